@@ -1,11 +1,21 @@
-' Stand-in for the maker's Axdlf_Controles ActiveX wrappers: fixed-list combo.
+' Stand-in for the maker's Axdlf_Controles ActiveX wrappers: the combo boxes of (code, description) items.
+' The list the lost OcxState held is handed over by the form (ConnectionString and Query, code first) and read by Rellena().
 Namespace Axdlf_Controles
 
     Public Class AxComboLista
         Inherits System.Windows.Forms.UserControl
         Implements System.ComponentModel.ISupportInitialize
 
+        Private WithEvents Lista As New ComboBox With {.Dock = DockStyle.Fill, .DropDownStyle = ComboBoxStyle.DropDownList}
         Public Property OcxState As System.Windows.Forms.AxHost.State
+        Public Property ConnectionString As String
+        Public Property Query As String
+
+        Public Event ClickEvent As EventHandler
+
+        Public Sub New()
+            Controls.Add(Lista)
+        End Sub
 
         Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
         End Sub
@@ -13,26 +23,64 @@ Namespace Axdlf_Controles
         Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
         End Sub
 
-        Public Event ClickEvent As EventHandler
-
-        Public ReadOnly Property Codigo As String
-            Get
-                Throw New NotImplementedException("AxComboLista.Codigo")
-            End Get
-        End Property
-
-        Public ReadOnly Property Descripcion As String
-            Get
-                Throw New NotImplementedException("AxComboLista.Descripcion")
-            End Get
-        End Property
-
-        Public Sub Buscar(ByVal codigo As Object)
-            Throw New NotImplementedException("AxComboLista.Buscar")
+        ''' <summary>(Re)reads the list from Query.</summary>
+        Public Sub Rellena()
+            Lista.Items.Clear()
+            Using conn As New MySqlConnector.MySqlConnection(ConnectionString)
+                conn.Open()
+                Using dr As DbDataReader = New MySqlConnector.MySqlCommand(Query, conn).ExecuteReader()
+                    While dr.Read()
+                        Lista.Items.Add(New Pacific.ItemData(Convert.ToString(dr(1)), Convert.ToString(dr(0))))
+                    End While
+                End Using
+            End Using
         End Sub
 
-        Public Sub Rellena()
-            Throw New NotImplementedException("AxComboLista.Rellena")
+        ''' <summary>Selects the item of that code (none when no item has it).</summary>
+        Public Sub Buscar(ByVal codigo As Object)
+            Lista.SelectedIndex = -1
+            For i As Integer = 0 To Lista.Items.Count - 1
+                If CType(Lista.Items(i), Pacific.ItemData).CodeItem = Convert.ToString(codigo) Then Lista.SelectedIndex = i
+            Next
+        End Sub
+
+        Public ReadOnly Property ListCount As Integer
+            Get
+                Return Lista.Items.Count
+            End Get
+        End Property
+
+        Public Property ListIndex As Integer
+            Get
+                Return Lista.SelectedIndex
+            End Get
+            Set(ByVal value As Integer)
+                Lista.SelectedIndex = value
+            End Set
+        End Property
+
+        ''' <summary>The current item's code; "" when none. Setting it selects that code.</summary>
+        Public Property Codigo As String
+            Get
+                Return If(Lista.SelectedItem Is Nothing, "", CType(Lista.SelectedItem, Pacific.ItemData).CodeItem)
+            End Get
+            Set(ByVal value As String)
+                Buscar(value)
+            End Set
+        End Property
+
+        ''' <summary>The current item's description; setting it shows that text when no item is selected.</summary>
+        Public Property Descripcion As String
+            Get
+                Return If(Lista.SelectedItem Is Nothing, "", Lista.SelectedItem.ToString())
+            End Get
+            Set(ByVal value As String)
+                If Lista.SelectedItem Is Nothing Then Lista.Text = value
+            End Set
+        End Property
+
+        Private Sub Lista_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles Lista.SelectionChangeCommitted
+            RaiseEvent ClickEvent(Me, e)
         End Sub
     End Class
 

@@ -1,18 +1,71 @@
 ' Stand-in for the maker's Pacific library: search windows.
 Namespace Pacific
 
+    ''' <summary>
+    ''' The modal search window: a grid of the rows of Query with a filter box; Enter or a double click picks the
+    ''' current row, Esc cancels. PrincipalField is the picked row's first column ("" when cancelled).
+    ''' </summary>
     Public Class SearchTable
+        Private ReadOnly db As DataBase
+        Protected Query As String
+        Protected Title As String = "Búsqueda"
+        Private _principal As String = ""
+
         Public Sub New(ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
-            Throw New NotImplementedException("SearchTable.New")
+            db = New DataBase(startupPath, companyId, companiesDB)
         End Sub
 
         Public Overridable Sub Show()
-            Throw New NotImplementedException("SearchTable.Show")
+            _principal = ""
+            Dim table As DataTable = db.FillDataset(Query).Tables(0)
+            Using form As New Form(), filtro As New TextBox(), grid As New DataGridView()
+                form.Text = Title
+                form.StartPosition = FormStartPosition.CenterParent
+                form.Size = New Size(640, 420)
+                filtro.Name = "Filtro"
+                filtro.Dock = DockStyle.Top
+                grid.Name = "Grid"
+                grid.Dock = DockStyle.Fill
+                grid.ReadOnly = True
+                grid.AllowUserToAddRows = False
+                grid.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+                grid.DataSource = table.DefaultView
+                form.Controls.Add(grid)
+                form.Controls.Add(filtro)
+                Dim pick As Action = Sub()
+                                         If grid.CurrentRow Is Nothing Then Return
+                                         _principal = Convert.ToString(grid.CurrentRow.Cells(0).Value)
+                                         form.DialogResult = DialogResult.OK
+                                     End Sub
+                Dim keys As KeyEventHandler = Sub(sender, e)
+                                                  If e.KeyCode = System.Windows.Forms.Keys.Enter Then
+                                                      e.Handled = True
+                                                      pick()
+                                                  ElseIf e.KeyCode = System.Windows.Forms.Keys.Escape Then
+                                                      form.DialogResult = DialogResult.Cancel
+                                                  End If
+                                              End Sub
+                AddHandler filtro.TextChanged, Sub() table.DefaultView.RowFilter = RowFilter(table, filtro.Text)
+                AddHandler filtro.KeyDown, keys
+                AddHandler grid.KeyDown, keys
+                AddHandler grid.DoubleClick, Sub() pick()
+                form.ShowDialog()
+            End Using
         End Sub
+
+        ''' <summary>Rows with the text in any column.</summary>
+        Private Shared Function RowFilter(ByVal table As DataTable, ByVal text As String) As String
+            Dim escaped As String = System.Text.RegularExpressions.Regex.Replace(text.Replace("'", "''"), "[\[\]*%]", "[$0]")
+            Dim parts As New List(Of String)
+            For Each column As DataColumn In table.Columns
+                parts.Add("CONVERT([" & column.ColumnName & "], 'System.String') LIKE '%" & escaped & "%'")
+            Next
+            Return String.Join(" OR ", parts)
+        End Function
 
         Public ReadOnly Property PrincipalField As String
             Get
-                Throw New NotImplementedException("SearchTable.PrincipalField")
+                Return _principal
             End Get
         End Property
     End Class
