@@ -52,12 +52,14 @@ Namespace Pacific
             System.IO.File.WriteAllLines(file, lines)
         End Sub
 
+    ''' <summary>True for a digit or Backspace.</summary>
     Public Function NumericInt(ByVal c As Char) As Boolean
-        Throw New NotImplementedException("FunctionStatic.NumericInt")
+        Return Char.IsDigit(c) OrElse c = ChrW(8)
     End Function
 
+    ''' <summary>True for a letter or Backspace.</summary>
     Public Function OnlyText(ByVal c As Char) As Boolean
-        Throw New NotImplementedException("FunctionStatic.OnlyText")
+        Return Char.IsLetter(c) OrElse c = ChrW(8)
     End Function
 
     Public Function FolioRuta(ByVal incrementa As Boolean, ByVal ruta As Object, ByVal tipo As TypeFolio, ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String) As String

@@ -75,6 +75,8 @@ Namespace Pacific
 
         Public Sub New(ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
             MyBase.New(startupPath, companyId, companiesDB)
+            Query = "SELECT NUM_CAM AS Código, DES_CAM AS Descripción, PLA_CAM AS Placas, NUM_ECO AS Económico FROM tblCamiones ORDER BY NUM_CAM"
+            Title = "Vehículos"
         End Sub
     End Class
 
@@ -83,6 +85,8 @@ Namespace Pacific
 
         Public Sub New(ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
             MyBase.New(startupPath, companyId, companiesDB)
+            Query = "SELECT COD_RUTA AS Código, DES_RUTA AS Descripción, PREFIJO AS Prefijo FROM tblRutas ORDER BY COD_RUTA"
+            Title = "Rutas"
         End Sub
     End Class
 
@@ -91,6 +95,8 @@ Namespace Pacific
 
         Public Sub New(ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
             MyBase.New(startupPath, companyId, companiesDB)
+            Query = "SELECT COD_REP AS Código, DES_REP AS Descripción FROM tblRepVisitas ORDER BY COD_REP"
+            Title = "Reporte de visitas"
         End Sub
     End Class
 
