@@ -15,14 +15,8 @@ Namespace Axdlf_Controles
 
         Public Event KeyPressEvent(ByVal sender As Object, ByVal e As __Texto_KeyPressEvent)
 
-        Public Property CtlText As String
-            Get
-                Throw New NotImplementedException("AxTexto.CtlText")
-            End Get
-            Set(ByVal value As String)
-                Throw New NotImplementedException("AxTexto.CtlText")
-            End Set
-        End Property
+        ' Placeholder until the catalogues issue's AxTexto merges (take that version).
+        Public Property CtlText As String = ""
     End Class
 
 End Namespace
