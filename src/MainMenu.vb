@@ -147,6 +147,9 @@ Public Class MainMenu
     Private Sub mnuUsuarios_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSisUsuarios.Click
         Usuarios.ShowDialog()
     End Sub
+    Private Sub mnuSisMnu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSisMnu.Click
+        Menus.ShowDialog()
+    End Sub
     Private Sub Ayuda_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Ayuda.Click
         Dim url As String = Application.StartupPath & "\Ayuda\PS_VRLManual.pdf"
         Process.Start(url)

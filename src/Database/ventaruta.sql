@@ -15,7 +15,7 @@ CREATE TABLE tblMenusVR (
   NOMBRE_OPCION VARCHAR(50) NOT NULL
 );
 -- SIST's password is "sist" (PSRegistros' encoding).
-INSERT INTO tblUsuarios VALUES ('SIST', 0, 'SISTEMA', 'dHNpcw==', 'dHNpcw==', NULL, 1, 0);
+INSERT INTO tblUsuarios VALUES ('SIST', 0, 'SISTEMA', 'dHNpcw==', 'dHNpcw==', '0', 1, 0);
 INSERT INTO tblMenusVR (COD_USUARIO, ORDEN_MENU, NOMBRE_OPCION) VALUES
   ('SIST',1,'mnuFile'),('SIST',2,'mnuFileOpe'),('SIST',3,'mnuFileExi'),('SIST',4,'mnuLiq'),('SIST',5,'mnuLiqSal'),
   ('SIST',6,'mnuLiqLiq'),('SIST',7,'mnuLiqCor'),('SIST',8,'mnuLiqArq'),('SIST',9,'mnuLiqCon'),('SIST',10,'mnuLiqRegMov'),

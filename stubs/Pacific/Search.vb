@@ -99,6 +99,8 @@ Namespace Pacific
 
         Public Sub New(ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
             MyBase.New(startupPath, companyId, companiesDB)
+            Query = "SELECT COD_VEN, NOM_VEN FROM tblVendedores ORDER BY NOM_VEN"
+            Title = "Vendedores"
         End Sub
     End Class
 
@@ -107,6 +109,8 @@ Namespace Pacific
 
         Public Sub New(ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
             MyBase.New(startupPath, companyId, companiesDB)
+            Query = "SELECT COD_TIP, DES_TIP FROM tblTipoVendedor ORDER BY COD_TIP"
+            Title = "Tipos de vendedor"
         End Sub
     End Class
 
@@ -115,6 +119,8 @@ Namespace Pacific
 
         Public Sub New(ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
             MyBase.New(startupPath, companyId, companiesDB)
+            Query = "SELECT COD_USU, NOM_USU FROM tblUsuarios ORDER BY NOM_USU"
+            Title = "Usuarios"
         End Sub
     End Class
 

@@ -1,0 +1,25 @@
+-- Delfin: SIST's menu tree for company 1, shown by the Menús screen. A group has TIPO_MENU 0; its items have
+-- TIPO_MENU = the group's COD_MENU. 53 (Menús) is the item the screen never hides from the open main menu.
+INSERT INTO tblMenusVR (COD_USU, NUM_EMPRESA, NAME_MENU, COD_MENU, CAPTION_MENU, TIPO_MENU) VALUES
+  ('SIST',1,'mnuFile','10','Archivo',0),
+  ('SIST',1,'mnuFileOpe','11','Abrir Empresa',10),
+  ('SIST',1,'mnuFileExi','12','Salir',10),
+  ('SIST',1,'mnuLiq','20','Liquidaciones',0),
+  ('SIST',1,'mnuLiqSal','21','Registro de Carga',20),
+  ('SIST',1,'mnuLiqLiq','22','Liquidación',20),
+  ('SIST',1,'mnuLiqCor','23','Corte de Caja',20),
+  ('SIST',1,'mnuLiqArq','24','Arqueo de Caja',20),
+  ('SIST',1,'mnuLiqCon','25','Consultas',20),
+  ('SIST',1,'mnuLiqRegMov','26','Registro de Movimientos en Ruta',20),
+  ('SIST',1,'mnuAlm','30','Almacén',0),
+  ('SIST',1,'mnuAlmCam','31','Carga de Camión',30),
+  ('SIST',1,'mnuAlmRec','32','Recepción de Ruta',30),
+  ('SIST',1,'mnuCon','40','Personalizar',0),
+  ('SIST',1,'mnuConVeh','41','Vehículos',40),
+  ('SIST',1,'mnuConRut','42','Rutas',40),
+  ('SIST',1,'mnuConVen','43','Vendedores',40),
+  ('SIST',1,'mnuConRep','44','Reporte de Visitas',40),
+  ('SIST',1,'mnuConPar','45','Parámetros',40),
+  ('SIST',1,'mnuSis','51','Sistema',0),
+  ('SIST',1,'mnuSisUsuarios','52','Usuarios',51),
+  ('SIST',1,'mnuSisMnu','53','Menús',51);
