@@ -16,7 +16,9 @@ if ! mariadb-admin -uroot ping >/dev/null 2>&1; then
   (setsid mysqld_safe --user=mysql >/tmp/mysqld_safe.log 2>&1 &)
   for i in $(seq 1 120); do mariadb-admin -uroot ping >/dev/null 2>&1 && break; sleep 0.5; done
 fi
-mariadb -uroot -e "CREATE USER IF NOT EXISTS 'ventaruta'@'localhost' IDENTIFIED BY 'ventaruta';
+# The program leaves many connections open (as it did with Jet): allow plenty.
+mariadb -uroot -e "SET GLOBAL max_connections=4000;
+  CREATE USER IF NOT EXISTS 'ventaruta'@'localhost' IDENTIFIED BY 'ventaruta';
   CREATE USER IF NOT EXISTS 'ventaruta'@'127.0.0.1' IDENTIFIED BY 'ventaruta';
   GRANT ALL ON *.* TO 'ventaruta'@'localhost'; GRANT ALL ON *.* TO 'ventaruta'@'127.0.0.1';"
 fresh=no; [ "${1:-}" = fresh ] && { fresh=yes; shift; }
