@@ -174,7 +174,7 @@ Public Class Cortes
         Dim Path As String = Application.StartupPath & "\Ayuda\" & "PS_VRLManual.pdf"
         ' Process.Start opens the PDF with its associated program. It throws if the file or the
         ' association is missing.
-        System.Diagnostics.Process.Start(Path)
+        Process.Start(Path)
     End Sub
 
     'PROCEDIMIENTO OBSOLETO

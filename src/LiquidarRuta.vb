@@ -398,7 +398,7 @@ Public Class LiquidarRuta
     Private Sub VerAyuda()
 
         Dim path As String = Application.StartupPath + "\Ayuda\PS_VRLManual.pdf"
-        System.Diagnostics.Process.Start(path)
+        Process.Start(path)
 
     End Sub
 

@@ -41,7 +41,7 @@ Public Class Parametros
 
     Private Sub VerAyuda()
         Dim RutaAyuda As String = Application.StartupPath & "\Ayuda\PS_VRLManual.pdf"
-        System.Diagnostics.Process.Start(RutaAyuda)
+        Process.Start(RutaAyuda)
     End Sub
 
     ''' <summary>

@@ -74,6 +74,6 @@ Public Class RecepcionRuta
     ''' </summary>
     Private Sub VerAyuda()
         Dim RutaAyuda As String = Application.StartupPath & "\Ayuda\PS_VRLManual.pdf"
-        System.Diagnostics.Process.Start(RutaAyuda)
+        Process.Start(RutaAyuda)
     End Sub
 End Class

@@ -1590,7 +1590,7 @@ Public Class RegistraMovimientos
    ''' </summary>
    Private Sub VerAyuda()
       Dim pathArchivoAyuda As String = Application.StartupPath + "\Ayuda\PS_VRLManual.pdf"
-      System.Diagnostics.Process.Start(pathArchivoAyuda)
+      Process.Start(pathArchivoAyuda)
    End Sub
 
    ''' <summary>

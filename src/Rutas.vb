@@ -80,7 +80,7 @@ Public Class Rutas
         Dim File As String
         File = Application.StartupPath & "\Ayuda\PS_VRLManual.pdf"
         ' Opens the manual with whatever program the system associates with PDF files.
-        System.Diagnostics.Process.Start(File)
+        Process.Start(File)
     End Sub
 
     Private Sub Rutas_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

@@ -90,7 +90,7 @@ Public Class Vehiculos
     Private Sub VerAyuda()
         Dim ruta As String
         ruta = Application.StartupPath & "\Ayuda\" & "PS_VRLManual.pdf"
-        System.Diagnostics.Process.Start(ruta)
+        Process.Start(ruta)
     End Sub
 
     ''' <summary>

@@ -188,7 +188,7 @@ Public Class Vendedores
         Dim Ubicacion As String
         Ubicacion = Application.StartupPath + "\Ayuda\PS_VRLManual.pdf"
         ' The manual opens in whatever program the system associates with PDF files.
-        System.Diagnostics.Process.Start(Ubicacion)
+        Process.Start(Ubicacion)
     End Sub
 
     'Si la captura es correcta entonces se procede a grabar el registro
