@@ -426,6 +426,7 @@ ErrorInsertar:
         ' type.
         Dim cn As DbConnection
         Dim db As Pacific.DataBase
+        TipoCorte() ' sets sIdent for the current type before it is read
         Dim Identificador As String = sIdent & Mid(Year(Fecha.Value), 3, 2)
         Dim Mes, Dia, Siguiente As String
         Dim objFormato As PS_BaseDatos.clsFormato
@@ -443,6 +444,7 @@ ErrorInsertar:
 
         dr = db.ExecuteReader("SELECT COUNT(COD_CAJ) FROM tblCortes WHERE FECHA_COR=" & objFormato.GenerarFecha(Fecha.Value, db.ProviderNumber) & " AND TIP_COR=" & TipoCorte() & ";", cn)
         If dr.HasRows Then
+            dr.Read()
             Siguiente = dr(0) + 1
         Else
             Siguiente = "1"

@@ -51,9 +51,17 @@ Namespace Pacific
         End Sub
     End Class
 
+    ''' <summary>The ticket printer: each printed document is appended as text to Impresora.txt in the startup folder.</summary>
     Public Class Printer
+        Public ReadOnly FileName As String
+
         Public Sub New(ByVal startupPath As String)
-            Throw New NotImplementedException("Printer.New")
+            FileName = System.IO.Path.Combine(startupPath, "Impresora.txt")
+        End Sub
+
+        ''' <summary>Prints one document: its lines, then a cut line.</summary>
+        Public Sub Print(ByVal lines As System.Collections.Generic.IEnumerable(Of String))
+            System.IO.File.AppendAllText(FileName, String.Join(Environment.NewLine, lines) & Environment.NewLine & New String("-"c, 40) & Environment.NewLine)
         End Sub
     End Class
 
