@@ -1,26 +1,24 @@
 Namespace Controles
 
+    ''' <summary>Registro de carga: creates a settlement (EN_RUTA 0) with the goods to load, or edits a registered one.</summary>
     Public Class ControlRegistraCarga
-        Inherits UserControl
+        Inherits ControlCarga
 
-        Public Sub FillControl(ByVal startupPath As String, ByVal codigoUsuario As String, ByVal companyId As Short, ByVal companiesDB As String)
-            Throw New NotImplementedException("ControlRegistraCarga.FillControl")
-        End Sub
-
-        Public Sub LoadLiquidacion(ByVal folio As String)
-            Throw New NotImplementedException("ControlRegistraCarga.LoadLiquidacion")
-        End Sub
-
-        Public Sub SearchArticulos()
-            Throw New NotImplementedException("ControlRegistraCarga.SearchArticulos")
+        Public Sub New()
+            MyBase.New(False)
         End Sub
 
         Public Function UpdateLiquidacion() As Boolean
-            Throw New NotImplementedException("ControlRegistraCarga.UpdateLiquidacion")
+            Return GuardarCarga()
         End Function
 
+        ''' <summary>Drops the rows of the selected cells (not while a cell is being typed in).</summary>
         Public Sub DeleteRows()
-            Throw New NotImplementedException("ControlRegistraCarga.DeleteRows")
+            If Grid.IsCurrentCellInEditMode Then Return
+            For Each row As DataGridViewRow In Grid.SelectedCells.Cast(Of DataGridViewCell).Select(Function(c) c.OwningRow).Distinct().ToList()
+                If Not row.IsNewRow Then Grid.Rows.Remove(row)
+            Next
+            ShowTotal()
         End Sub
     End Class
 

@@ -2,29 +2,48 @@
 Namespace Pacific
 
     Public Class FunctionsLiquidacion
+        Private ReadOnly db As DataBase
+        Private ReadOnly startupPath As String
+
         Public Sub New(ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
-            Throw New NotImplementedException("FunctionsLiquidacion.New")
+            Me.startupPath = startupPath
+            db = New DataBase(startupPath, companyId, companiesDB)
         End Sub
 
+        ''' <summary>The list holds ItemData(name, code) of the rows of sql (code, name).</summary>
+        Private Sub FillList(ByVal list As ComboBox, ByVal sql As String, ByVal ParamArray values() As Object)
+            list.Items.Clear()
+            For Each row As DataRow In db.Rows(sql, values).Rows
+                list.Items.Add(New ItemData(Convert.ToString(row(1)), Convert.ToString(row(0))))
+            Next
+        End Sub
+
+        ''' <summary>Trucks that no open settlement (EN_RUTA other than 3) holds.</summary>
         Public Sub FillListCamionesDisponibles(ByVal list As ComboBox)
-            Throw New NotImplementedException("FunctionsLiquidacion.FillListCamionesDisponibles")
+            FillList(list, "SELECT NUM_CAM, DES_CAM FROM tblCamiones WHERE NUM_CAM NOT IN (SELECT COD_VEH FROM tblLiquidaciones WHERE EN_RUTA<>3) ORDER BY DES_CAM")
         End Sub
 
         Public Overloads Sub FillListRutas(ByVal list As ComboBox)
-            Throw New NotImplementedException("FunctionsLiquidacion.FillListRutas")
+            FillList(list, "SELECT COD_RUTA, DES_RUTA FROM tblRutas ORDER BY DES_RUTA")
         End Sub
 
         Public Overloads Sub FillListRutas(ByVal tree As TreeView)
             Throw New NotImplementedException("FunctionsLiquidacion.FillListRutas")
         End Sub
 
+        ''' <summary>Active sellers of the route type ([VTA EN RUTA] TIPOVEND); every active seller when todos.</summary>
         Public Overloads Sub FillListVendedores(ByVal list As ComboBox, ByVal todos As Boolean)
-            Throw New NotImplementedException("FunctionsLiquidacion.FillListVendedores")
+            FillList(list, "SELECT COD_VEN, NOM_VEN FROM tblVendedores WHERE COD_STS=1 AND (@p0 OR COD_TIP=@p1) ORDER BY NOM_VEN", todos, TipoVendedor())
         End Sub
 
+        ''' <summary>Active sellers of the route type, and this seller whatever his type or status.</summary>
         Public Overloads Sub FillListVendedores(ByVal list As ComboBox, ByVal codigoVendedor As String)
-            Throw New NotImplementedException("FunctionsLiquidacion.FillListVendedores")
+            FillList(list, "SELECT COD_VEN, NOM_VEN FROM tblVendedores WHERE (COD_STS=1 AND COD_TIP=@p0) OR COD_VEN=@p1 ORDER BY NOM_VEN", TipoVendedor(), codigoVendedor)
         End Sub
+
+        Private Function TipoVendedor() As Integer
+            Return CInt(Val(FunctionStatic.ReadIni("VTA EN RUTA", "TIPOVEND", startupPath)))
+        End Function
     End Class
 
     Public Class Liquidador

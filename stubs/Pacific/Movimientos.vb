@@ -402,24 +402,31 @@ Namespace Pacific
         End Property
     End Class
 
+    ''' <summary>
+    ''' The settlement file PATHXML\&lt;FOL_LIQ&gt;.Xml: a DataSet "VentaRuta" written as XML. Table "Liquidation" holds the
+    ''' folio; the route movements (visits, movements, their rows) go into tables of their own beside it.
+    ''' </summary>
     Public Class GlobalContainer
+        Private ReadOnly data As New DataSet("VentaRuta")
+        Private _liquidationFolio As String = ""
+
         Public Sub New()
-            Throw New NotImplementedException("GlobalContainer.New")
+            data.Tables.Add("Liquidation").Columns.Add("LiquidationFolio", GetType(String))
         End Sub
 
         Public Property LiquidationFolio As String
             Get
-                Throw New NotImplementedException("GlobalContainer.LiquidationFolio")
+                Return _liquidationFolio
             End Get
             Set(ByVal value As String)
-                Throw New NotImplementedException("GlobalContainer.LiquidationFolio")
+                _liquidationFolio = value
             End Set
         End Property
 
+        ''' <summary>Records LiquidationFolio in the file's Liquidation table.</summary>
         Public Sub AddLiquidationFolio()
-            Throw New NotImplementedException("GlobalContainer.AddLiquidationFolio")
+            data.Tables("Liquidation").Rows.Add(_liquidationFolio)
         End Sub
-
         Public Sub LoadXml(ByVal path As String)
             Throw New NotImplementedException("GlobalContainer.LoadXml")
         End Sub
@@ -428,10 +435,11 @@ Namespace Pacific
             Throw New NotImplementedException("GlobalContainer.UpdateLiquidationFolio")
         End Sub
 
+        ''' <summary>Writes the file &lt;LiquidationFolio&gt;.Xml into the folder path (ending in a separator), creating the folder.</summary>
         Public Sub SaveFile(ByVal path As String)
-            Throw New NotImplementedException("GlobalContainer.SaveFile")
+            System.IO.Directory.CreateDirectory(path)
+            data.WriteXml(path & _liquidationFolio & ".Xml")
         End Sub
-
         Public WriteOnly Property IdMovement As String
             Set(ByVal value As String)
                 Throw New NotImplementedException("GlobalContainer.IdMovement")
@@ -591,62 +599,92 @@ Namespace Pacific
         End Sub
     End Class
 
+    ''' <summary>An article's codes: COD1_ART (principal) and the alternate codes COD2_ART, COD3_ART of tblCatArticulos.</summary>
     Public Class ManagerProducts
+        Private ReadOnly db As DataBase
+
         Public Sub New(ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
-            Throw New NotImplementedException("ManagerProducts.New")
+            db = New DataBase(startupPath, companyId, companiesDB)
         End Sub
 
+        ''' <summary>The principal code of the article with this principal or alternate code; the code itself when none has it.</summary>
         Public Function CodigoPrincipalDeArticulo(ByVal codigo As String) As String
-            Throw New NotImplementedException("ManagerProducts.CodigoPrincipalDeArticulo")
+            Dim rows As DataTable = db.Rows("SELECT COD1_ART FROM tblCatArticulos WHERE COD1_ART=@p0 OR COD2_ART=@p0 OR COD3_ART=@p0 ORDER BY COD1_ART<>@p0", codigo)
+            Return If(rows.Rows.Count > 0, Convert.ToString(rows.Rows(0)(0)), codigo)
         End Function
 
+        ''' <summary>Code number tipoCodigo (1 principal, 2 or 3 alternate) of the article with this principal code; "" when it has none.</summary>
         Public Function CodigoAlternoDeArticulo(ByVal codigo As String, ByVal tipoCodigo As Integer) As String
-            Throw New NotImplementedException("ManagerProducts.CodigoAlternoDeArticulo")
+            If tipoCodigo < 1 OrElse tipoCodigo > 3 Then Return ""
+            Dim rows As DataTable = db.Rows("SELECT COD" & tipoCodigo & "_ART FROM tblCatArticulos WHERE COD1_ART=@p0", codigo)
+            Return If(rows.Rows.Count > 0, Convert.ToString(rows.Rows(0)(0)), "")
         End Function
     End Class
-
     Public Class Functions
         Public Sub New(ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
             Throw New NotImplementedException("Functions.New")
         End Sub
     End Class
 
+    ''' <summary>
+    ''' The price with tax of an article for a customer: the price of the customer's list (tblCatClientes.LIS_PRE, 1 to 3) for
+    ''' the unit in tblUndCosPreArt (PRE1_VTA..PRE3_VTA), plus the article's tax IVA_ART percent. Without a unit, the article's
+    ''' first unit. [Error] when the article, or the unit for it, is unknown. The quantity and the other rows do not change it.
+    ''' </summary>
     Public Class DevuelvePrecio
+        Private ReadOnly _error As Boolean = True
+        Private ReadOnly _unidad As String = ""
+        Private ReadOnly _descripcion As String = ""
+        Private ReadOnly _precio As Decimal
+        Private ReadOnly _codigo1 As String = ""
+
         Public Sub New(ByVal codigoCliente As String, ByVal cantidad As Decimal, ByVal codigo1 As String, ByVal codigoUnidad As String, ByVal partidas As System.Array, ByVal connectionString As String, ByVal startupPath As String, ByVal companyId As Short)
-            Throw New NotImplementedException("DevuelvePrecio.New")
+            Dim db As New DataBase(startupPath, connectionString, "")
+            Dim clientes As DataTable = db.Rows("SELECT LIS_PRE FROM tblCatClientes WHERE COD_CLI=@p0", codigoCliente)
+            Dim lista As Integer = If(clientes.Rows.Count > 0, CInt(clientes.Rows(0)(0)), 1)
+            Dim columna As String = "PRE" & If(lista < 1 OrElse lista > 3, 1, lista) & "_VTA"
+            Dim rows As DataTable = db.Rows("SELECT A.COD1_ART, A.DES1_ART, U.COD_UND, U." & columna & " * (1 + A.IVA_ART / 100) FROM tblCatArticulos A " &
+                                            "JOIN tblUndCosPreArt U ON U.COD1_ART=A.COD1_ART WHERE A.COD1_ART=@p0 AND (@p1='' OR U.COD_UND=@p1) ORDER BY U.NUM_UND LIMIT 1",
+                                            codigo1, If(codigoUnidad, ""))
+            If rows.Rows.Count = 0 Then Return
+            Dim row As DataRow = rows.Rows(0)
+            _codigo1 = Convert.ToString(row(0))
+            _descripcion = Convert.ToString(row(1))
+            _unidad = Convert.ToString(row(2))
+            _precio = Math.Round(Convert.ToDecimal(row(3)), 4)
+            _error = False
         End Sub
 
         Public ReadOnly Property [Error] As Boolean
             Get
-                Throw New NotImplementedException("DevuelvePrecio.Error")
+                Return _error
             End Get
         End Property
 
         Public ReadOnly Property CodigoUnidad As String
             Get
-                Throw New NotImplementedException("DevuelvePrecio.CodigoUnidad")
+                Return _unidad
             End Get
         End Property
 
         Public ReadOnly Property DescripcionArticulo As String
             Get
-                Throw New NotImplementedException("DevuelvePrecio.DescripcionArticulo")
+                Return _descripcion
             End Get
         End Property
 
         Public ReadOnly Property PrecioConImpuesto As Decimal
             Get
-                Throw New NotImplementedException("DevuelvePrecio.PrecioConImpuesto")
+                Return _precio
             End Get
         End Property
 
         Public ReadOnly Property Codigo1Articulo As String
             Get
-                Throw New NotImplementedException("DevuelvePrecio.Codigo1Articulo")
+                Return _codigo1
             End Get
         End Property
     End Class
-
     Public Class Vendedor
         Public Sub New(ByVal codigoVendedor As String, ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
             Throw New NotImplementedException("Vendedor.New")

@@ -9,6 +9,8 @@ Namespace Pacific
         Private ReadOnly db As DataBase
         Protected Query As String
         Protected Title As String = "Búsqueda"
+        ''' <summary>The filter the window opens with.</summary>
+        Protected InitialFilter As String = ""
         Private _principal As String = ""
 
         Public Sub New(ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
@@ -49,6 +51,7 @@ Namespace Pacific
                 AddHandler filtro.KeyDown, keys
                 AddHandler grid.KeyDown, keys
                 AddHandler grid.DoubleClick, Sub() pick()
+                filtro.Text = InitialFilter
                 form.ShowDialog()
             End Using
         End Sub
@@ -123,6 +126,8 @@ Namespace Pacific
 
         Public Sub New(ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
             MyBase.New(startupPath, companyId, companiesDB)
+            Query = "SELECT FOL_LIQ, FEC_LIQ, RUTA, COD_VEN, COD_VEH, IMPORTE, EN_RUTA FROM tblLiquidaciones ORDER BY FOL_LIQ DESC"
+            Title = "Liquidaciones"
         End Sub
     End Class
 
@@ -131,6 +136,8 @@ Namespace Pacific
 
         Public Sub New(ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
             MyBase.New(startupPath, companyId, companiesDB)
+            Query = "SELECT COD_CLI, NOM_CLI FROM tblCatClientes ORDER BY NOM_CLI"
+            Title = "Clientes"
         End Sub
     End Class
 
@@ -141,17 +148,21 @@ Namespace Pacific
             MyBase.New(startupPath, companyId, companiesDB)
         End Sub
 
+        ''' <summary>The text the window opens filtered by.</summary>
         Public Property [Like] As String
             Get
-                Throw New NotImplementedException("SearchArticulos.Like")
+                Return InitialFilter
             End Get
             Set(ByVal value As String)
-                Throw New NotImplementedException("SearchArticulos.Like")
+                InitialFilter = value
             End Set
         End Property
 
+        ''' <summary>Articles of the type mercancia ([FAST FOOD] MERCANCIA).</summary>
         Public Overloads Sub Show(ByVal mercancia As String)
-            Throw New NotImplementedException("SearchArticulos.Show")
+            Query = "SELECT COD1_ART, DES1_ART, COD2_ART, COD3_ART FROM tblCatArticulos WHERE TIP_ART=" & CInt(Val(mercancia)) & " ORDER BY DES1_ART"
+            Title = "Artículos"
+            MyBase.Show()
         End Sub
     End Class
 

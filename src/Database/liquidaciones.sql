@@ -1,0 +1,65 @@
+-- Settlements: the goods loaded (articles, their units and prices), customers, the settlements, their loads and the sellers' account.
+CREATE TABLE tblCatUnidades (
+  COD_UND VARCHAR(5) PRIMARY KEY,
+  DES_UND VARCHAR(50) NOT NULL,
+  ENT_UND VARCHAR(1) NOT NULL DEFAULT '0'      -- '1': whole quantities only
+);
+CREATE TABLE tblCatArticulos (
+  COD1_ART VARCHAR(20) PRIMARY KEY,            -- principal code
+  COD2_ART VARCHAR(20) NULL,                   -- alternate codes ([VTA EN RUTA] CODARTIC 2, 3)
+  COD3_ART VARCHAR(20) NULL,
+  DES1_ART VARCHAR(100) NOT NULL,
+  TIP_ART SMALLINT NOT NULL DEFAULT 1,         -- article type; [FAST FOOD] MERCANCIA names the goods' type
+  IVA_ART DECIMAL(5,2) NOT NULL DEFAULT 0       -- tax, percent
+);
+CREATE TABLE tblUndCosPreArt (
+  NUM_UND INT AUTO_INCREMENT PRIMARY KEY,      -- the article's first unit is its lowest
+  COD1_ART VARCHAR(20) NOT NULL,
+  COD_UND VARCHAR(5) NOT NULL,
+  COS_PRO DECIMAL(14,4) NOT NULL DEFAULT 0,
+  PRE1_VTA DECIMAL(14,4) NOT NULL DEFAULT 0,   -- prices before tax, by the customer's price list
+  PRE2_VTA DECIMAL(14,4) NOT NULL DEFAULT 0,
+  PRE3_VTA DECIMAL(14,4) NOT NULL DEFAULT 0,
+  UNIQUE (COD1_ART, COD_UND)
+);
+CREATE TABLE tblCatClientes (
+  COD_CLI VARCHAR(10) PRIMARY KEY,
+  NOM_CLI VARCHAR(100) NOT NULL,
+  LIS_PRE SMALLINT NOT NULL DEFAULT 1          -- price list 1 to 3
+);
+-- The general customer, whose prices value a load by default.
+INSERT INTO tblCatClientes (COD_CLI, NOM_CLI, LIS_PRE) VALUES ('PUBLIC', 'PÚBLICO EN GENERAL', 1);
+-- EN_RUTA: 0 load registered, 1 on route, 2 received, 3 settled.
+CREATE TABLE tblLiquidaciones (
+  FOL_LIQ VARCHAR(10) PRIMARY KEY,
+  FEC_LIQ DATE NOT NULL,
+  RUTA VARCHAR(4) NOT NULL,
+  COD_VEN VARCHAR(4) NOT NULL,
+  COD_VEH VARCHAR(4) NOT NULL,
+  IMPORTE DECIMAL(14,2) NOT NULL DEFAULT 0,
+  SALDO DECIMAL(14,2) NOT NULL DEFAULT 0,
+  VTAS_CRED DECIMAL(14,2) NOT NULL DEFAULT 0,
+  COBRADO DECIMAL(14,2) NOT NULL DEFAULT 0,
+  ALM_ENT VARCHAR(10) NULL,                    -- the user who loaded the truck
+  EN_RUTA SMALLINT NOT NULL DEFAULT 0
+);
+CREATE TABLE tblCargas (
+  FOL_LIQ VARCHAR(10) NOT NULL,
+  REN_CAR SMALLINT NOT NULL,
+  COD1_ART VARCHAR(20) NOT NULL,
+  COD_UND VARCHAR(5) NOT NULL,
+  CANTIDAD DECIMAL(14,4) NOT NULL,
+  PRECIO DECIMAL(14,4) NOT NULL,               -- with tax
+  IMPORTE DECIMAL(14,2) NOT NULL,
+  PRIMARY KEY (FOL_LIQ, REN_CAR)
+);
+-- The sellers' account: CON_GRL 'CLIQ' charges (a load, COD_CON 'SRUT'), 'ALIQ' credits.
+CREATE TABLE tblMovVendedor (
+  NUM_MOV INT AUTO_INCREMENT PRIMARY KEY,
+  COD_VEN VARCHAR(4) NOT NULL,
+  FOL_LIQ VARCHAR(10) NOT NULL,
+  FEC_MOV DATETIME NOT NULL,
+  CON_GRL VARCHAR(4) NOT NULL,
+  COD_CON VARCHAR(4) NOT NULL,
+  IMPORTE DECIMAL(14,2) NOT NULL
+);

@@ -1,0 +1,7 @@
+-- Sellers (only the columns the settlements read; the sellers' issue completes them).
+CREATE TABLE tblVendedores (
+  COD_VEN VARCHAR(4) PRIMARY KEY,
+  NOM_VEN VARCHAR(100) NOT NULL,
+  COD_TIP SMALLINT NOT NULL,
+  COD_STS SMALLINT NOT NULL
+);
