@@ -15,7 +15,7 @@ Namespace Controles
         Friend ReadOnly Cliente As New TextBox With {.ReadOnly = True}
         Friend ReadOnly NombreCliente As New Label With {.AutoSize = True}
         Friend WithEvents Grid As New DataGridView With {.Dock = DockStyle.Fill, .AllowUserToDeleteRows = False}
-        Friend ReadOnly Total As New Label With {.Dock = DockStyle.Right, .Width = 150, .TextAlign = ContentAlignment.MiddleRight}
+        Friend ReadOnly Total As New Label With {.Location = New Point(600, 4), .Width = 150, .TextAlign = ContentAlignment.MiddleRight}
 
         Protected startupPath, codigoUsuario, companiesDB As String
         Protected companyId As Short
@@ -29,16 +29,16 @@ Namespace Controles
             Dim footer As New Panel With {.Dock = DockStyle.Bottom, .Height = 28}
             AddField(header, "Folio", Folio, 8, 8, 100)
             AddField(header, "Fecha", Fecha, 190, 8, 110)
-            AddField(header, "Ruta", ListRutas, 8, 38, 200)
-            AddField(header, "Vendedor", ListVendedores, 290, 38, 200)
-            AddField(header, "Vehículo", ListVehiculos, 580, 38, 200)
+            AddField(header, "Ruta", ListRutas, 8, 38, 160)
+            AddField(header, "Vendedor", ListVendedores, 250, 38, 160)
+            AddField(header, "Vehículo", ListVehiculos, 490, 38, 160)
             If conCliente Then
                 AddField(header, "Cliente", Cliente, 370, 8, 80)
                 NombreCliente.Location = New Point(520, 11)
                 header.Controls.Add(NombreCliente)
             End If
+            footer.Controls.Add(New Label With {.Text = "Total", .Location = New Point(550, 8), .AutoSize = True})
             footer.Controls.Add(Total)
-            footer.Controls.Add(New Label With {.Text = "Total", .Dock = DockStyle.Right, .TextAlign = ContentAlignment.MiddleRight})
             For Each c As String() In {New String() {"Articulo", "Artículo"}, New String() {"Descripcion", "Descripción"}, New String() {"Unidad", "Unidad"},
                                        New String() {"Cantidad", "Cantidad"}, New String() {"Precio", "Precio"}, New String() {"Importe", "Importe"}}
                 Grid.Columns.Add(c(0), c(1))
