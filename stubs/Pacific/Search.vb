@@ -8,6 +8,7 @@ Namespace Pacific
     Public Class SearchTable
         Private ReadOnly db As DataBase
         Protected Query As String
+        Protected Values() As Object = {}
         Protected Title As String = "Búsqueda"
         ''' <summary>The filter the window opens with.</summary>
         Protected InitialFilter As String = ""
@@ -19,7 +20,7 @@ Namespace Pacific
 
         Public Overridable Sub Show()
             _principal = ""
-            Dim table As DataTable = db.FillDataset(Query).Tables(0)
+            Dim table As DataTable = db.Rows(Query, Values)
             Using form As New Form(), filtro As New TextBox(), grid As New DataGridView()
                 form.Text = Title
                 form.StartPosition = FormStartPosition.CenterParent
@@ -172,7 +173,8 @@ Namespace Pacific
 
         ''' <summary>Articles of the type mercancia ([FAST FOOD] MERCANCIA).</summary>
         Public Overloads Sub Show(ByVal mercancia As String)
-            Query = "SELECT COD1_ART, DES1_ART, COD2_ART, COD3_ART FROM tblCatArticulos WHERE TIP_ART=" & CInt(Val(mercancia)) & " ORDER BY DES1_ART"
+            Query = "SELECT COD1_ART, DES1_ART, COD2_ART, COD3_ART FROM tblCatArticulos WHERE TIP_ART=@p0 ORDER BY DES1_ART"
+            Values = {Val(mercancia)}
             Title = "Artículos"
             MyBase.Show()
         End Sub
