@@ -42,14 +42,6 @@ Public Class CargaTests
         Return list.Items.Cast(Of Pacific.ItemData).Select(Function(i) i.CodeItem).ToArray()
     End Function
 
-    ''' <summary>Picks the row filtered by text in a search window.</summary>
-    Private Shared Function Pick(ByVal text As String) As Action(Of Form)
-        Return Sub(f)
-                   f.Controls("Filtro").Text = text
-                   Key(f.Controls("Grid"), Keys.Enter)
-               End Sub
-    End Function
-
     <Test>
     Public Sub RegistroDeCargaSavesANewSettlementWithItsGoods()
         Dim menu As MainMenu = Login()

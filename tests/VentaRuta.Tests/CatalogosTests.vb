@@ -1,35 +1,6 @@
 ''' <summary>Issue: the catalogues Vehículos, Rutas and Reporte de visitas.</summary>
 Public Class CatalogosTests
 
-    ''' <summary>Logs in, opens the catalogue from its menu item and runs body on it; the form is closed afterwards and
-    ''' body's failure rethrown. The nested dialogs get answers in order. Returns what the dialogs showed.</summary>
-    Private Shared Function Drive(Of T As Form)(ByVal item As Func(Of MainMenu, ToolStripItem), ByVal body As Action(Of T), ByVal ParamArray answers() As Object) As List(Of String)
-        Dim menu As MainMenu = Login()
-        Dim failure As Exception = Nothing
-        Dim open As Action(Of Form) = Sub(f)
-                                          Try
-                                              body(CType(f, T))
-                                          Catch ex As Exception
-                                              failure = ex
-                                          End Try
-                                          f.DialogResult = DialogResult.Cancel
-                                      End Sub
-        Using d As New Dialogs(New Object() {open}.Concat(answers).ToArray())
-            Click(item(menu))
-            menu.Hide()
-            If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
-            Return d.Shown
-        End Using
-    End Function
-
-    ''' <summary>Answers a search window: filters on text and picks the first row with Enter.</summary>
-    Private Shared Function Pick(ByVal text As String) As Action(Of Form)
-        Return Sub(f)
-                   f.Controls("Filtro").Text = text
-                   Key(f.Controls("Grid"), Keys.Enter)
-               End Sub
-    End Function
-
     Private Shared Function Box(ByVal f As Form, ByVal name As String) As TextBox
         Return CType(f.Controls.Find(name, True)(0), TextBox)
     End Function
@@ -49,8 +20,9 @@ Public Class CatalogosTests
                                            ByVal des As String, ByVal code As String, ByVal fill As Action(Of T), ByVal loaded As Action(Of T))
         Sql("DELETE FROM " & table & " WHERE " & key & "=@p0", code)
         Dim stored As Func(Of Object) = Function() Sql("SELECT " & des & " FROM " & table & " WHERE " & key & "=@p0", code)
-        Dim shown As List(Of String) = Drive(Of T)(
-            item,
+        Dim menu As MainMenu = Login()
+        Dim shown As String() = Drive(Of T)(
+            item(menu),
             Sub(f)
                 Dim description As TextBox = Box(f, "Description")
                 Type(Box(f, "Code"), code)
@@ -82,10 +54,11 @@ Public Class CatalogosTests
                 Assert.AreEqual(0, Sql("SELECT COUNT(*) FROM " & table & " WHERE " & des & "='VACIO'"))
             End Sub,
             DialogResult.No, DialogResult.Yes, Pick(code), DialogResult.Yes)
-        Assert.AreEqual(5, shown.Count, String.Join("|", shown))
+        menu.Hide()
+        Assert.AreEqual(4, shown.Length, String.Join("|", shown))
+        StringAssert.EndsWith(": " & Ini("MENSAJE", "MSG01"), shown(0))
         StringAssert.EndsWith(": " & Ini("MENSAJE", "MSG01"), shown(1))
-        StringAssert.EndsWith(": " & Ini("MENSAJE", "MSG01"), shown(2))
-        StringAssert.EndsWith(": " & Ini("MENSAJE", "MSG02"), shown(4))
+        StringAssert.EndsWith(": " & Ini("MENSAJE", "MSG02"), shown(3))
     End Sub
 
     <Test>
@@ -122,8 +95,9 @@ Public Class CatalogosTests
     Public Sub RutasRefusesBadPrefixesAndFoliosAndFiltersKeys()
         Sql("DELETE FROM tblRutas WHERE COD_RUTA IN ('R2','R9')")
         Sql("INSERT INTO tblRutas VALUES ('R9','RUTA NUEVE',0,'CD','1CD0000001','2CD0000001','3CD0000001','4CD0000001','5CD0000001')")
-        Dim shown As List(Of String) = Drive(Of Rutas)(
-            Function(m) m.mnuConRut,
+        Dim menu As MainMenu = Login()
+        Dim shown As String() = Drive(Of Rutas)(
+            menu.mnuConRut,
             Sub(f)
                 Dim fill = Sub(prefijo As String, ventas As String)
                                Type(f.Code, "R2") : f.Description.Text = "RUTA DOS"
@@ -146,7 +120,8 @@ Public Class CatalogosTests
                 Assert.AreEqual("RUTA NUEVE", Sql("SELECT DES_RUTA FROM tblRutas WHERE COD_RUTA='R9'"))
             End Sub,
             DialogResult.OK, DialogResult.OK, DialogResult.OK, DialogResult.Yes)
-        Assert.AreEqual({"RUTAS: ", "Información: El prefijo debe ser de 2 dígitos", "Información: Los folios para la ruta deben ser de 7 dígitos",
-                         "Información: RUTA NUEVE ya tiene asignado el prefijo CD", "Información: " & Ini("MENSAJE", "MSG01")}, shown.ToArray())
+        menu.Hide()
+        Assert.AreEqual({"Información: El prefijo debe ser de 2 dígitos", "Información: Los folios para la ruta deben ser de 7 dígitos",
+                         "Información: RUTA NUEVE ya tiene asignado el prefijo CD", "Información: " & Ini("MENSAJE", "MSG01")}, shown)
     End Sub
 End Class

@@ -56,6 +56,34 @@ Public Module Ui
         Return VentaRuta.My.MyProject.Forms.MainMenu
     End Function
 
+    ''' <summary>Opens the screen of a main-menu item and runs body on it; the screen is then closed. The other answers go to the
+    ''' dialogs the body opens, in order. Returns "caption: message" of those dialogs.</summary>
+    Public Function Drive(Of T As Form)(ByVal item As ToolStripItem, ByVal body As Action(Of T), ByVal ParamArray answers() As Object) As String()
+        Dim failure As Exception = Nothing
+        Dim run As Action(Of Form) = Sub(f)
+                                         Try
+                                             body(CType(f, T))
+                                         Catch ex As Exception
+                                             failure = ex
+                                         Finally
+                                             f.DialogResult = DialogResult.Cancel
+                                         End Try
+                                     End Sub
+        Using d As New Dialogs(New Object() {run}.Concat(answers).ToArray())
+            Click(item)
+            If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+            Return d.Shown.Skip(1).ToArray()
+        End Using
+    End Function
+
+    ''' <summary>Answers a search window: filters by text and picks the first row.</summary>
+    Public Function Pick(ByVal text As String) As Action(Of Form)
+        Return Sub(f)
+                   f.Controls("Filtro").Text = text
+                   Key(f.Controls("Grid"), Keys.Enter)
+               End Sub
+    End Function
+
     Public Function Db() As Pacific.DataBase
         Return New Pacific.DataBase(Application.StartupPath, 1S, Jet)
     End Function
