@@ -743,6 +743,7 @@ Public Class RegistraMovimientos
         Dim Respuesta As Boolean = False
         mdbDataReader = mdb.ExecuteReader("SELECT COD_CLI, NOM_CLI FROM tblCatClientes WHERE COD_CLI='" & TextoSql(CodigoCliente) & "'", mdbConnection)
         If mdbDataReader.HasRows Then
+            mdbDataReader.Read()
             Respuesta = True
             NombreCliente.Text = mdbDataReader.GetString(1)
         Else
@@ -1734,11 +1735,13 @@ Public Class RegistraMovimientos
          If (mdbDataReader("CON_CEP") = "C/CR") Then
             rdr = mdb.ExecuteReader("SELECT FOL_REF FROM tblRenCargosAbonos WHERE FOL_DOC='" & TextoSql(foliodoc) & "';", mdbConnection)
             If (rdr.HasRows = True) Then
+               rdr.Read()
                foliodoc = "" & rdr("FOL_REF")
             End If
          End If
          rdr = mdb.ExecuteReader("SELECT FOLIO_FACT FROM tblNotasPorFactura WHERE FOLIO_NV='" & TextoSql(foliodoc) & "';", mdbConnection)
          If rdr.HasRows = True Then
+            rdr.Read()
             foliodoc = "" & rdr("FOLIO_FACT")
          Else
             foliodoc = ""
@@ -1770,11 +1773,13 @@ Public Class RegistraMovimientos
          If (mdbDataReader("CON_CEP") = "C/CR") Then
             rdr = mdb.ExecuteReader("SELECT FOL_REF FROM tblRenCargosAbonos WHERE FOL_DOC='" & TextoSql(foliodoc) & "';", mdbConnection)
             If (rdr.HasRows = True) Then
+               rdr.Read()
                foliodoc = "" & rdr("FOL_REF")
             End If
          End If
          rdr = mdb.ExecuteReader("SELECT FOLIO_FACT FROM tblNotasPorFactura WHERE FOLIO_NV='" & TextoSql(foliodoc) & "';", mdbConnection)
          If rdr.HasRows = True Then
+            rdr.Read()
             foliodoc = "" & rdr("FOLIO_FACT")
          Else
             foliodoc = ""

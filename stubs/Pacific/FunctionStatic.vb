@@ -60,8 +60,21 @@ Namespace Pacific
         Throw New NotImplementedException("FunctionStatic.OnlyText")
     End Function
 
+    ''' <summary>
+    ''' The route's next folio of a type (tblRutas: type digit, prefix, number, e.g. "1AB0000001"); when incrementa, the
+    ''' route's counter moves on to the next number ("1AB0000002"). "" when the route has none.
+    ''' </summary>
     Public Function FolioRuta(ByVal incrementa As Boolean, ByVal ruta As Object, ByVal tipo As TypeFolio, ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String) As String
-        Throw New NotImplementedException("FunctionStatic.FolioRuta")
+        Dim column As String = {"FOL_VTA", "FOL_PAG", "FOL_PED", "FOL_DEV", "FOL_CAM"}(tipo)
+        Using conn As DbConnection = New DataBase(startupPath, companyId, companiesDB).CreateDBConnection()
+            Dim folio As String = Convert.ToString(Sql.Command(conn, "SELECT " & column & " FROM tblRutas WHERE COD_RUTA=@p0", Convert.ToString(ruta)).ExecuteScalar())
+            If incrementa AndAlso folio.Length > 3 Then
+                Dim number As String = folio.Substring(3)
+                Dim siguiente As String = folio.Substring(0, 3) & (CLng(number) + 1).ToString().PadLeft(number.Length, "0"c)
+                Sql.Command(conn, "UPDATE tblRutas SET " & column & "=@p1 WHERE COD_RUTA=@p0", Convert.ToString(ruta), siguiente).ExecuteNonQuery()
+            End If
+            Return folio
+        End Using
     End Function
     End Module
 End Namespace

@@ -25,569 +25,363 @@ Namespace Pacific
         Intercambio
     End Enum
 
+    ''' <summary>One article row of a sale, order, return or exchange, as the grid shows it.</summary>
     Public Class Detalle
+        Public ReadOnly Cantidad, CodigoArticulo, Precio, CodigoUnidad, Descripcion1Articulo As String
+
         Public Sub New(ByVal cantidad As String, ByVal codigoArticulo As String, ByVal precio As String, ByVal codigoUnidad As String, ByVal descripcion As Object)
-            Throw New NotImplementedException("Detalle.New")
+            Me.Cantidad = cantidad
+            Me.CodigoArticulo = codigoArticulo
+            Me.Precio = precio
+            Me.CodigoUnidad = codigoUnidad
+            Descripcion1Articulo = Convert.ToString(descripcion)
         End Sub
 
-        Public ReadOnly Property Cantidad As String
+        Public ReadOnly Property Importe As Decimal
             Get
-                Throw New NotImplementedException("Detalle.Cantidad")
-            End Get
-        End Property
-
-        Public ReadOnly Property CodigoArticulo As String
-            Get
-                Throw New NotImplementedException("Detalle.CodigoArticulo")
-            End Get
-        End Property
-
-        Public ReadOnly Property CodigoUnidad As String
-            Get
-                Throw New NotImplementedException("Detalle.CodigoUnidad")
-            End Get
-        End Property
-
-        Public ReadOnly Property Precio As String
-            Get
-                Throw New NotImplementedException("Detalle.Precio")
-            End Get
-        End Property
-
-        Public ReadOnly Property Descripcion1Articulo As String
-            Get
-                Throw New NotImplementedException("Detalle.Descripcion1Articulo")
+                Return Convert.ToDecimal(Cantidad) * Convert.ToDecimal(Precio)
             End Get
         End Property
     End Class
 
+    ''' <summary>The amount a payment puts on one open document of the customer.</summary>
     Public Class DetallePago
+        Public ReadOnly Abono, FolioReferencia As String
+
         Public Sub New(ByVal abono As String, ByVal folioReferencia As String)
-            Throw New NotImplementedException("DetallePago.New")
+            Me.Abono = abono
+            Me.FolioReferencia = folioReferencia
         End Sub
+    End Class
 
-        Public ReadOnly Property Abono As String
-            Get
-                Throw New NotImplementedException("DetallePago.Abono")
-            End Get
-        End Property
-
-        Public ReadOnly Property FolioReferencia As String
-            Get
-                Throw New NotImplementedException("DetallePago.FolioReferencia")
-            End Get
-        End Property
+    ''' <summary>What every movement has: its folio, its customer and its rows.</summary>
+    Public MustInherit Class Movimiento(Of T)
+        Public Property Folio As String
+        Public Property CodigoCliente As String
+        Public ReadOnly Detalles As New List(Of T)
     End Class
 
     Public Class Venta
-        Public Sub New()
-            Throw New NotImplementedException("Venta.New")
-        End Sub
-
-        Public Property Folio As String
-            Get
-                Throw New NotImplementedException("Venta.Folio")
-            End Get
-            Set(ByVal value As String)
-                Throw New NotImplementedException("Venta.Folio")
-            End Set
-        End Property
-
-        Public Property CodigoCliente As String
-            Get
-                Throw New NotImplementedException("Venta.CodigoCliente")
-            End Get
-            Set(ByVal value As String)
-                Throw New NotImplementedException("Venta.CodigoCliente")
-            End Set
-        End Property
-
+        Inherits Movimiento(Of Detalle)
+        ''' <summary>0 Contado, 1 Crédito.</summary>
         Public Property Tipo As Byte
-            Get
-                Throw New NotImplementedException("Venta.Tipo")
-            End Get
-            Set(ByVal value As Byte)
-                Throw New NotImplementedException("Venta.Tipo")
-            End Set
-        End Property
-
         Public Property Total As Decimal
-            Get
-                Throw New NotImplementedException("Venta.Total")
-            End Get
-            Set(ByVal value As Decimal)
-                Throw New NotImplementedException("Venta.Total")
-            End Set
-        End Property
-
-        Public ReadOnly Property Detalles As System.Collections.Generic.List(Of Detalle)
-            Get
-                Throw New NotImplementedException("Venta.Detalles")
-            End Get
-        End Property
 
         Public Shared Operator +(ByVal entity As Venta, ByVal detail As Detalle) As Venta
-            Throw New NotImplementedException("Venta.+")
+            entity.Detalles.Add(detail)
+            Return entity
         End Operator
     End Class
 
     Public Class Pedido
-        Public Sub New()
-            Throw New NotImplementedException("Pedido.New")
-        End Sub
-
-        Public Property Folio As String
-            Get
-                Throw New NotImplementedException("Pedido.Folio")
-            End Get
-            Set(ByVal value As String)
-                Throw New NotImplementedException("Pedido.Folio")
-            End Set
-        End Property
-
-        Public Property CodigoCliente As String
-            Get
-                Throw New NotImplementedException("Pedido.CodigoCliente")
-            End Get
-            Set(ByVal value As String)
-                Throw New NotImplementedException("Pedido.CodigoCliente")
-            End Set
-        End Property
-
+        Inherits Movimiento(Of Detalle)
         Public Property Total As Decimal
-            Get
-                Throw New NotImplementedException("Pedido.Total")
-            End Get
-            Set(ByVal value As Decimal)
-                Throw New NotImplementedException("Pedido.Total")
-            End Set
-        End Property
-
-        Public ReadOnly Property Detalles As System.Collections.Generic.List(Of Detalle)
-            Get
-                Throw New NotImplementedException("Pedido.Detalles")
-            End Get
-        End Property
 
         Public Shared Operator +(ByVal entity As Pedido, ByVal detail As Detalle) As Pedido
-            Throw New NotImplementedException("Pedido.+")
+            entity.Detalles.Add(detail)
+            Return entity
         End Operator
     End Class
 
     Public Class Devolucion
-        Public Sub New()
-            Throw New NotImplementedException("Devolucion.New")
-        End Sub
-
-        Public Property Folio As String
-            Get
-                Throw New NotImplementedException("Devolucion.Folio")
-            End Get
-            Set(ByVal value As String)
-                Throw New NotImplementedException("Devolucion.Folio")
-            End Set
-        End Property
-
-        Public Property CodigoCliente As String
-            Get
-                Throw New NotImplementedException("Devolucion.CodigoCliente")
-            End Get
-            Set(ByVal value As String)
-                Throw New NotImplementedException("Devolucion.CodigoCliente")
-            End Set
-        End Property
+        Inherits Movimiento(Of Detalle)
 
         Public ReadOnly Property Total As Decimal
             Get
-                Throw New NotImplementedException("Devolucion.Total")
-            End Get
-        End Property
-
-        Public ReadOnly Property Detalles As System.Collections.Generic.List(Of Detalle)
-            Get
-                Throw New NotImplementedException("Devolucion.Detalles")
+                Return Detalles.Sum(Function(d) d.Importe)
             End Get
         End Property
 
         Public Shared Operator +(ByVal entity As Devolucion, ByVal detail As Detalle) As Devolucion
-            Throw New NotImplementedException("Devolucion.+")
+            entity.Detalles.Add(detail)
+            Return entity
         End Operator
     End Class
 
     Public Class Intercambio
-        Public Sub New()
-            Throw New NotImplementedException("Intercambio.New")
-        End Sub
-
-        Public Property Folio As String
-            Get
-                Throw New NotImplementedException("Intercambio.Folio")
-            End Get
-            Set(ByVal value As String)
-                Throw New NotImplementedException("Intercambio.Folio")
-            End Set
-        End Property
-
-        Public Property CodigoCliente As String
-            Get
-                Throw New NotImplementedException("Intercambio.CodigoCliente")
-            End Get
-            Set(ByVal value As String)
-                Throw New NotImplementedException("Intercambio.CodigoCliente")
-            End Set
-        End Property
+        Inherits Movimiento(Of Detalle)
 
         Public ReadOnly Property Total As Decimal
             Get
-                Throw New NotImplementedException("Intercambio.Total")
-            End Get
-        End Property
-
-        Public ReadOnly Property Detalles As System.Collections.Generic.List(Of Detalle)
-            Get
-                Throw New NotImplementedException("Intercambio.Detalles")
+                Return Detalles.Sum(Function(d) d.Importe)
             End Get
         End Property
 
         Public Shared Operator +(ByVal entity As Intercambio, ByVal detail As Detalle) As Intercambio
-            Throw New NotImplementedException("Intercambio.+")
+            entity.Detalles.Add(detail)
+            Return entity
         End Operator
     End Class
 
     Public Class Pago
-        Public Sub New()
-            Throw New NotImplementedException("Pago.New")
-        End Sub
-
-        Public Property Folio As String
-            Get
-                Throw New NotImplementedException("Pago.Folio")
-            End Get
-            Set(ByVal value As String)
-                Throw New NotImplementedException("Pago.Folio")
-            End Set
-        End Property
-
-        Public Property CodigoCliente As String
-            Get
-                Throw New NotImplementedException("Pago.CodigoCliente")
-            End Get
-            Set(ByVal value As String)
-                Throw New NotImplementedException("Pago.CodigoCliente")
-            End Set
-        End Property
-
+        Inherits Movimiento(Of DetallePago)
         Public Property Total As Decimal
-            Get
-                Throw New NotImplementedException("Pago.Total")
-            End Get
-            Set(ByVal value As Decimal)
-                Throw New NotImplementedException("Pago.Total")
-            End Set
-        End Property
-
-        Public ReadOnly Property Detalles As System.Collections.Generic.List(Of DetallePago)
-            Get
-                Throw New NotImplementedException("Pago.Detalles")
-            End Get
-        End Property
 
         Public Shared Operator +(ByVal entity As Pago, ByVal detail As DetallePago) As Pago
-            Throw New NotImplementedException("Pago.+")
+            entity.Detalles.Add(detail)
+            Return entity
         End Operator
     End Class
 
-    Public Class Ventas
-        Public Sub New()
-            Throw New NotImplementedException("Ventas.New")
-        End Sub
+    ''' <summary>A list of movements; setting the item at Count appends.</summary>
+    Public Class Coleccion(Of T)
+        Private ReadOnly items As New List(Of T)
 
         Public ReadOnly Property Count As Integer
             Get
-                Throw New NotImplementedException("Ventas.Count")
+                Return items.Count
             End Get
         End Property
 
-        Default Public Property Item(ByVal index As Integer) As Venta
+        Default Public Property Item(ByVal index As Integer) As T
             Get
-                Throw New NotImplementedException("Ventas.Item")
+                Return items(index)
             End Get
-            Set(ByVal value As Venta)
-                Throw New NotImplementedException("Ventas.Item")
+            Set(ByVal value As T)
+                If index = items.Count Then items.Add(value) Else items(index) = value
             End Set
         End Property
+    End Class
+
+    Public Class Ventas
+        Inherits Coleccion(Of Venta)
     End Class
 
     Public Class Pedidos
-        Public Sub New()
-            Throw New NotImplementedException("Pedidos.New")
-        End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Throw New NotImplementedException("Pedidos.Count")
-            End Get
-        End Property
-
-        Default Public Property Item(ByVal index As Integer) As Pedido
-            Get
-                Throw New NotImplementedException("Pedidos.Item")
-            End Get
-            Set(ByVal value As Pedido)
-                Throw New NotImplementedException("Pedidos.Item")
-            End Set
-        End Property
+        Inherits Coleccion(Of Pedido)
     End Class
 
     Public Class Devoluciones
-        Public Sub New()
-            Throw New NotImplementedException("Devoluciones.New")
-        End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Throw New NotImplementedException("Devoluciones.Count")
-            End Get
-        End Property
-
-        Default Public Property Item(ByVal index As Integer) As Devolucion
-            Get
-                Throw New NotImplementedException("Devoluciones.Item")
-            End Get
-            Set(ByVal value As Devolucion)
-                Throw New NotImplementedException("Devoluciones.Item")
-            End Set
-        End Property
+        Inherits Coleccion(Of Devolucion)
     End Class
 
     Public Class Intercambios
-        Public Sub New()
-            Throw New NotImplementedException("Intercambios.New")
-        End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Throw New NotImplementedException("Intercambios.Count")
-            End Get
-        End Property
-
-        Default Public Property Item(ByVal index As Integer) As Intercambio
-            Get
-                Throw New NotImplementedException("Intercambios.Item")
-            End Get
-            Set(ByVal value As Intercambio)
-                Throw New NotImplementedException("Intercambios.Item")
-            End Set
-        End Property
+        Inherits Coleccion(Of Intercambio)
     End Class
 
     Public Class Pagos
-        Public Sub New()
-            Throw New NotImplementedException("Pagos.New")
-        End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Throw New NotImplementedException("Pagos.Count")
-            End Get
-        End Property
-
-        Default Public Property Item(ByVal index As Integer) As Pago
-            Get
-                Throw New NotImplementedException("Pagos.Item")
-            End Get
-            Set(ByVal value As Pago)
-                Throw New NotImplementedException("Pagos.Item")
-            End Set
-        End Property
+        Inherits Coleccion(Of Pago)
     End Class
 
+    ''' <summary>
+    ''' The settlement file PATHXML\[FOL_LIQ].Xml as a DataSet "VentaRuta": table Liquidacion (FolioLiquidacion), Visitas
+    ''' (one per customer), Movimientos (IdMovement is the folio, MovementType a MovementsType name), Partidas (the
+    ''' article rows of sales, orders, returns and exchanges) and Abonos (the documents a payment pays). A visit or a
+    ''' movement is added blank, its values are set through the properties, and UpdateVisit/UpdateMovement write them.
+    ''' </summary>
     Public Class GlobalContainer
-        Public Sub New()
-            Throw New NotImplementedException("GlobalContainer.New")
+        Public ReadOnly Data As DataSet = NewFile()
+        Public LiquidationFolio As String
+        Public VisitsNumber As Integer
+        Public MovementsNumber As Integer
+        Private ReadOnly visit As New Dictionary(Of String, Object)
+        Private ReadOnly movement As New Dictionary(Of String, Object)
+
+        ''' <summary>An empty settlement file.</summary>
+        Public Shared Function NewFile() As DataSet
+            Dim file As New DataSet("VentaRuta")
+            Columns(file.Tables.Add("Liquidacion"), "FolioLiquidacion")
+            Columns(file.Tables.Add("Visitas"), "IdVisit", "IdClient", "IdSeller", "VisitDate:DateTime", "ArrivalHour:DateTime", "ExitHour:DateTime", "MovementNumber:Int16", "Report", "Note")
+            Columns(file.Tables.Add("Movimientos"), "IdMovement", "IdVisit", "IdClient", "MovementType", "SaleFolio", "PaymentFolio", "OrderFolio", "ArticleReturnFolio", "ArticleChangeFolio", "SaleAmount:Decimal", "PaymentForm:Byte")
+            Columns(file.Tables.Add("Partidas"), "IdMovement", "CodArt", "Desc", "Cant:Decimal", "Und", "Precio:Decimal")
+            Columns(file.Tables.Add("Abonos"), "IdMovement", "FolioDocumento", "Abono:Decimal")
+            Return file
+        End Function
+
+        Private Shared Sub Columns(ByVal table As DataTable, ByVal ParamArray specs() As String)
+            For Each spec As String In specs
+                Dim part() As String = spec.Split(":"c)
+                table.Columns.Add(part(0), If(part.Length > 1, Type.GetType("System." & part(1)), GetType(String)))
+            Next
         End Sub
 
-        Public Property LiquidationFolio As String
-            Get
-                Throw New NotImplementedException("GlobalContainer.LiquidationFolio")
-            End Get
-            Set(ByVal value As String)
-                Throw New NotImplementedException("GlobalContainer.LiquidationFolio")
-            End Set
-        End Property
+        Private Function FileName(ByVal folder As String) As String
+            Return System.IO.Path.Combine(folder, LiquidationFolio & ".Xml")
+        End Function
 
         Public Sub AddLiquidationFolio()
-            Throw New NotImplementedException("GlobalContainer.AddLiquidationFolio")
-        End Sub
-
-        Public Sub LoadXml(ByVal path As String)
-            Throw New NotImplementedException("GlobalContainer.LoadXml")
+            Data.Tables("Liquidacion").Rows.Add(LiquidationFolio)
         End Sub
 
         Public Sub UpdateLiquidationFolio()
-            Throw New NotImplementedException("GlobalContainer.UpdateLiquidationFolio")
+            If Data.Tables("Liquidacion").Rows.Count = 0 Then AddLiquidationFolio() Else Data.Tables("Liquidacion").Rows(0)(0) = LiquidationFolio
         End Sub
 
-        Public Sub SaveFile(ByVal path As String)
-            Throw New NotImplementedException("GlobalContainer.SaveFile")
+        ''' <summary>Reads the settlement's file in folder when it exists.</summary>
+        Public Sub LoadXml(ByVal folder As String)
+            If Not System.IO.File.Exists(FileName(folder)) Then Return
+            Data.Clear()
+            Data.ReadXml(FileName(folder), XmlReadMode.IgnoreSchema)
+            VisitsNumber = Data.Tables("Visitas").Rows.Count
+            MovementsNumber = Data.Tables("Movimientos").Rows.Count
+        End Sub
+
+        ''' <summary>Writes the settlement's file in folder, creating the folder when missing.</summary>
+        Public Sub SaveFile(ByVal folder As String)
+            System.IO.Directory.CreateDirectory(folder)
+            Data.WriteXml(FileName(folder))
         End Sub
 
         Public WriteOnly Property IdMovement As String
             Set(ByVal value As String)
-                Throw New NotImplementedException("GlobalContainer.IdMovement")
+                movement("IdMovement") = value
             End Set
         End Property
 
         Public WriteOnly Property SaleFolio As String
             Set(ByVal value As String)
-                Throw New NotImplementedException("GlobalContainer.SaleFolio")
+                movement("SaleFolio") = value
             End Set
         End Property
 
         Public WriteOnly Property PaymentFolio As String
             Set(ByVal value As String)
-                Throw New NotImplementedException("GlobalContainer.PaymentFolio")
+                movement("PaymentFolio") = value
             End Set
         End Property
 
         Public WriteOnly Property OrderFolio As String
             Set(ByVal value As String)
-                Throw New NotImplementedException("GlobalContainer.OrderFolio")
+                movement("OrderFolio") = value
             End Set
         End Property
 
         Public WriteOnly Property ArticleReturnFolio As String
             Set(ByVal value As String)
-                Throw New NotImplementedException("GlobalContainer.ArticleReturnFolio")
+                movement("ArticleReturnFolio") = value
             End Set
         End Property
 
         Public WriteOnly Property ArticleChangeFolio As String
             Set(ByVal value As String)
-                Throw New NotImplementedException("GlobalContainer.ArticleChangeFolio")
+                movement("ArticleChangeFolio") = value
             End Set
         End Property
 
         Public Function GetVisit(ByVal idVisit As String) As DataRow
-            Throw New NotImplementedException("GlobalContainer.GetVisit")
+            Dim n As Integer = GetNumberRowVisit(idVisit)
+            Return If(n < 0, Nothing, Data.Tables("Visitas").Rows(n))
         End Function
 
+        ''' <summary>The visit's row number, -1 when there is none.</summary>
         Public Function GetNumberRowVisit(ByVal idVisit As String) As Integer
-            Throw New NotImplementedException("GlobalContainer.GetNumberRowVisit")
+            Dim rows As DataRowCollection = Data.Tables("Visitas").Rows
+            For n As Integer = 0 To rows.Count - 1
+                If rows(n)("IdVisit").ToString() = idVisit Then Return n
+            Next
+            Return -1
         End Function
 
         Public Sub AddNewVisit()
-            Throw New NotImplementedException("GlobalContainer.AddNewVisit")
+            Data.Tables("Visitas").Rows.Add()
         End Sub
 
-        Public Property VisitsNumber As Integer
-            Get
-                Throw New NotImplementedException("GlobalContainer.VisitsNumber")
-            End Get
-            Set(ByVal value As Integer)
-                Throw New NotImplementedException("GlobalContainer.VisitsNumber")
-            End Set
-        End Property
-
+        ''' <summary>Also the visit of the movement being written.</summary>
         Public WriteOnly Property IdVisit As String
             Set(ByVal value As String)
-                Throw New NotImplementedException("GlobalContainer.IdVisit")
+                visit("IdVisit") = value
+                movement("IdVisit") = value
             End Set
         End Property
 
         Public WriteOnly Property IdClient As String
             Set(ByVal value As String)
-                Throw New NotImplementedException("GlobalContainer.IdClient")
+                visit("IdClient") = value
+                movement("IdClient") = value
             End Set
         End Property
 
         Public WriteOnly Property IdSeller As String
             Set(ByVal value As String)
-                Throw New NotImplementedException("GlobalContainer.IdSeller")
+                visit("IdSeller") = value
             End Set
         End Property
 
         Public WriteOnly Property VisitDate As Date
             Set(ByVal value As Date)
-                Throw New NotImplementedException("GlobalContainer.VisitDate")
+                visit("VisitDate") = value
             End Set
         End Property
 
         Public WriteOnly Property ArrivalHour As Date
             Set(ByVal value As Date)
-                Throw New NotImplementedException("GlobalContainer.ArrivalHour")
+                visit("ArrivalHour") = value
             End Set
         End Property
 
         Public WriteOnly Property ExitHour As Date
             Set(ByVal value As Date)
-                Throw New NotImplementedException("GlobalContainer.ExitHour")
+                visit("ExitHour") = value
             End Set
         End Property
 
         Public WriteOnly Property MovementsCount As Short
             Set(ByVal value As Short)
-                Throw New NotImplementedException("GlobalContainer.MovementsCount")
+                visit("MovementNumber") = value
             End Set
         End Property
 
         Public WriteOnly Property Report As String
             Set(ByVal value As String)
-                Throw New NotImplementedException("GlobalContainer.Report")
+                visit("Report") = value
             End Set
         End Property
 
         Public WriteOnly Property Note As String
             Set(ByVal value As String)
-                Throw New NotImplementedException("GlobalContainer.Note")
+                visit("Note") = value
             End Set
         End Property
 
         Public Sub UpdateVisit(ByVal rowNumber As Integer)
-            Throw New NotImplementedException("GlobalContainer.UpdateVisit")
+            For Each value As KeyValuePair(Of String, Object) In visit
+                Data.Tables("Visitas").Rows(rowNumber)(value.Key) = value.Value
+            Next
         End Sub
 
         Public WriteOnly Property MovementType As MovementsType
             Set(ByVal value As MovementsType)
-                Throw New NotImplementedException("GlobalContainer.MovementType")
+                movement("MovementType") = value.ToString()
             End Set
         End Property
 
         Public WriteOnly Property SaleAmount As Decimal
             Set(ByVal value As Decimal)
-                Throw New NotImplementedException("GlobalContainer.SaleAmount")
+                movement("SaleAmount") = value
             End Set
         End Property
 
+        ''' <summary>The sale's Tipo: 0 Contado, 1 Crédito.</summary>
         Public WriteOnly Property PaymentForm As Byte
             Set(ByVal value As Byte)
-                Throw New NotImplementedException("GlobalContainer.PaymentForm")
+                movement("PaymentForm") = value
             End Set
         End Property
 
         Public Sub AddNewMovement()
-            Throw New NotImplementedException("GlobalContainer.AddNewMovement")
+            Data.Tables("Movimientos").Rows.Add()
         End Sub
 
-        Public Property MovementsNumber As Integer
-            Get
-                Throw New NotImplementedException("GlobalContainer.MovementsNumber")
-            End Get
-            Set(ByVal value As Integer)
-                Throw New NotImplementedException("GlobalContainer.MovementsNumber")
-            End Set
-        End Property
-
+        ''' <summary>Rows of columns CodArt, Desc, Cant, Und, Precio, for the movement of this folio.</summary>
         Public Sub AddSaleRows(ByVal rows As DataTable, ByVal folio As String)
-            Throw New NotImplementedException("GlobalContainer.AddSaleRows")
+            For Each r As DataRow In rows.Rows
+                Data.Tables("Partidas").Rows.Add(folio, r("CodArt"), r("Desc"), Convert.ToDecimal(r("Cant")), r("Und"), Convert.ToDecimal(r("Precio")))
+            Next
         End Sub
 
+        ''' <summary>Rows holding the document folio in CodArt and the amount in Desc, for the movement being written.</summary>
         Public Sub AddPaymentRows(ByVal rows As DataTable)
-            Throw New NotImplementedException("GlobalContainer.AddPaymentRows")
+            For Each r As DataRow In rows.Rows
+                Data.Tables("Abonos").Rows.Add(movement("IdMovement"), r("CodArt"), Convert.ToDecimal(r("Desc")))
+            Next
         End Sub
 
+        ''' <summary>Writes the movement's values into its row; the next movement starts from none.</summary>
         Public Sub UpdateMovement(ByVal rowNumber As Integer)
-            Throw New NotImplementedException("GlobalContainer.UpdateMovement")
+            For Each value As KeyValuePair(Of String, Object) In movement
+                Data.Tables("Movimientos").Rows(rowNumber)(value.Key) = value.Value
+            Next
+            movement.Clear()
         End Sub
     End Class
 
@@ -605,9 +399,9 @@ Namespace Pacific
         End Function
     End Class
 
+    ''' <summary>Shared helpers of the movement screens; the screen only creates it.</summary>
     Public Class Functions
         Public Sub New(ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
-            Throw New NotImplementedException("Functions.New")
         End Sub
     End Class
 
@@ -647,47 +441,101 @@ Namespace Pacific
         End Property
     End Class
 
+    ''' <summary>Commands with their values as parameters @p0, @p1...</summary>
+    Friend Module Sql
+        ''' <summary>A command on conn, which it opens when closed.</summary>
+        Friend Function Command(ByVal conn As DbConnection, ByVal text As String, ByVal ParamArray values() As Object) As DbCommand
+            Dim cmd As DbCommand = conn.CreateCommand()
+            cmd.CommandText = text
+            For i As Integer = 0 To values.Length - 1
+                Dim p As DbParameter = cmd.CreateParameter()
+                p.ParameterName = "@p" & i
+                p.Value = If(values(i), DBNull.Value)
+                cmd.Parameters.Add(p)
+            Next
+            If conn.State <> ConnectionState.Open Then conn.Open()
+            Return cmd
+        End Function
+    End Module
+
+    ''' <summary>A seller's name and route (tblVendedores).</summary>
     Public Class Vendedor
+        Public ReadOnly Nombre, Ruta As String
+
         Public Sub New(ByVal codigoVendedor As String, ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
-            Throw New NotImplementedException("Vendedor.New")
+            Using conn As DbConnection = New DataBase(startupPath, companyId, companiesDB).CreateDBConnection()
+                Using dr As DbDataReader = Sql.Command(conn, "SELECT NOM_VEN, COD_RUTA FROM tblVendedores WHERE COD_VEN=@p0", codigoVendedor).ExecuteReader()
+                    If dr.Read() Then
+                        Nombre = Convert.ToString(dr("NOM_VEN"))
+                        Ruta = Convert.ToString(dr("COD_RUTA"))
+                    End If
+                End Using
+            End Using
         End Sub
-
-        Public ReadOnly Property Nombre As String
-            Get
-                Throw New NotImplementedException("Vendedor.Nombre")
-            End Get
-        End Property
-
-        Public ReadOnly Property Ruta As String
-            Get
-                Throw New NotImplementedException("Vendedor.Ruta")
-            End Get
-        End Property
     End Class
 
+    ''' <summary>Reads a settlement file (see GlobalContainer) back into its movements.</summary>
     Public Class ReadXmlVentaRuta
+        ''' <summary>The file's tables, as GlobalContainer.NewFile defines them.</summary>
+        Public ReadOnly Data As DataSet = GlobalContainer.NewFile()
+
         Public Sub New(ByVal document As System.Xml.XmlDocument, ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
-            Throw New NotImplementedException("ReadXmlVentaRuta.New")
+            Data.ReadXml(New System.Xml.XmlNodeReader(document), XmlReadMode.IgnoreSchema)
         End Sub
 
+        Private Iterator Function Movements(ByVal type As MovementsType) As IEnumerable(Of DataRow)
+            For Each r As DataRow In Data.Tables("Movimientos").Rows
+                If r("MovementType").ToString() = type.ToString() Then Yield r
+            Next
+        End Function
+
+        Private Function Rows(ByVal table As String, ByVal folio As String) As DataRow()
+            Return Data.Tables(table).Select("IdMovement='" & folio.Replace("'", "''") & "'")
+        End Function
+
+        ''' <summary>The movements of one type with their article rows; fill sets what else the type holds.</summary>
+        Private Function Read(Of TM As {Movimiento(Of Detalle), New}, TL As {Coleccion(Of TM), New})(ByVal type As MovementsType, Optional ByVal fill As Action(Of TM, DataRow) = Nothing) As TL
+            Dim list As New TL
+            For Each r As DataRow In Movements(type)
+                Dim m As New TM With {.Folio = r("IdMovement").ToString(), .CodigoCliente = r("IdClient").ToString()}
+                For Each p As DataRow In Rows("Partidas", m.Folio)
+                    m.Detalles.Add(New Detalle(CDec(p("Cant")).ToString("#,##0.00"), p("CodArt").ToString(), CDec(p("Precio")).ToString("#,##0.0000"), p("Und").ToString(), p("Desc")))
+                Next
+                If fill IsNot Nothing Then fill(m, r)
+                list(list.Count) = m
+            Next
+            Return list
+        End Function
+
         Public Function GetVentas() As Ventas
-            Throw New NotImplementedException("ReadXmlVentaRuta.GetVentas")
+            Return Read(Of Venta, Ventas)(MovementsType.Sale, Sub(v, r)
+                                                                   v.Tipo = CByte(r("PaymentForm"))
+                                                                   v.Total = CDec(r("SaleAmount"))
+                                                               End Sub)
         End Function
 
         Public Function GetPedidos() As Pedidos
-            Throw New NotImplementedException("ReadXmlVentaRuta.GetPedidos")
+            Return Read(Of Pedido, Pedidos)(MovementsType.Order, Sub(p, r) p.Total = CDec(r("SaleAmount")))
         End Function
 
         Public Function GetDevoluciones() As Devoluciones
-            Throw New NotImplementedException("ReadXmlVentaRuta.GetDevoluciones")
-        End Function
-
-        Public Function GetPagos() As Pagos
-            Throw New NotImplementedException("ReadXmlVentaRuta.GetPagos")
+            Return Read(Of Devolucion, Devoluciones)(MovementsType.ArticleReturn)
         End Function
 
         Public Function GetIntercambios() As Intercambios
-            Throw New NotImplementedException("ReadXmlVentaRuta.GetIntercambios")
+            Return Read(Of Intercambio, Intercambios)(MovementsType.ArticleChange)
+        End Function
+
+        Public Function GetPagos() As Pagos
+            Dim list As New Pagos
+            For Each r As DataRow In Movements(MovementsType.Payment)
+                Dim pago As New Pago With {.Folio = r("IdMovement").ToString(), .CodigoCliente = r("IdClient").ToString(), .Total = CDec(r("SaleAmount"))}
+                For Each a As DataRow In Rows("Abonos", pago.Folio)
+                    pago.Detalles.Add(New DetallePago(CDec(a("Abono")).ToString("#,##0.00"), a("FolioDocumento").ToString()))
+                Next
+                list(list.Count) = pago
+            Next
+            Return list
         End Function
     End Class
 
