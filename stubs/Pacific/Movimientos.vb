@@ -164,7 +164,7 @@ Namespace Pacific
     End Class
 
     ''' <summary>
-    ''' The settlement file PATHXML\[FOL_LIQ].Xml as a DataSet "VentaRuta": table Liquidacion (FolioLiquidacion), Visitas
+    ''' The settlement file PATHXML\[FOL_LIQ].Xml as a DataSet "VentaRuta": table Liquidation (LiquidationFolio), Visitas
     ''' (one per customer), Movimientos (IdMovement is the folio, MovementType a MovementsType name), Partidas (the
     ''' article rows of sales, orders, returns and exchanges) and Abonos (the documents a payment pays). A visit or a
     ''' movement is added blank, its values are set through the properties, and UpdateVisit/UpdateMovement write them.
@@ -180,7 +180,7 @@ Namespace Pacific
         ''' <summary>An empty settlement file.</summary>
         Public Shared Function NewFile() As DataSet
             Dim file As New DataSet("VentaRuta")
-            Columns(file.Tables.Add("Liquidacion"), "FolioLiquidacion")
+            Columns(file.Tables.Add("Liquidation"), "LiquidationFolio")
             Columns(file.Tables.Add("Visitas"), "IdVisit", "IdClient", "IdSeller", "VisitDate:DateTime", "ArrivalHour:DateTime", "ExitHour:DateTime", "MovementNumber:Int16", "Report", "Note")
             Columns(file.Tables.Add("Movimientos"), "IdMovement", "IdVisit", "IdClient", "MovementType", "SaleFolio", "PaymentFolio", "OrderFolio", "ArticleReturnFolio", "ArticleChangeFolio", "SaleAmount:Decimal", "PaymentForm:Byte")
             Columns(file.Tables.Add("Partidas"), "IdMovement", "CodArt", "Desc", "Cant:Decimal", "Und", "Precio:Decimal")
@@ -200,11 +200,11 @@ Namespace Pacific
         End Function
 
         Public Sub AddLiquidationFolio()
-            Data.Tables("Liquidacion").Rows.Add(LiquidationFolio)
+            Data.Tables("Liquidation").Rows.Add(LiquidationFolio)
         End Sub
 
         Public Sub UpdateLiquidationFolio()
-            If Data.Tables("Liquidacion").Rows.Count = 0 Then AddLiquidationFolio() Else Data.Tables("Liquidacion").Rows(0)(0) = LiquidationFolio
+            If Data.Tables("Liquidation").Rows.Count = 0 Then AddLiquidationFolio() Else Data.Tables("Liquidation").Rows(0)(0) = LiquidationFolio
         End Sub
 
         ''' <summary>Reads the settlement's file in folder when it exists.</summary>
