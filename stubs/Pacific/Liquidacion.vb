@@ -27,63 +27,146 @@ Namespace Pacific
         End Sub
     End Class
 
+    ''' <summary>Closes settlements: stores the payment forms received and posts the seller's credits.</summary>
     Public Class Liquidador
+        Private ReadOnly db As DataBase
+
         Public Sub New(ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
-            Throw New NotImplementedException("Liquidador.New")
+            db = New DataBase(startupPath, companyId, companiesDB)
         End Sub
 
-        Public Sub CierraLiquidacion(ByVal folio As String, ByVal importe As Decimal, ByVal formasPago As DataGridView, ByVal estado As Integer, ByVal codigoUsuario As String)
-            Throw New NotImplementedException("Liquidador.CierraLiquidacion")
+        ''' <summary>Stores each payment form with an amount (grid columns COD_FRP, IMPORTE) with the settlement,
+        ''' lowers its SALDO by importe and sets EN_RUTA=3 (settled).</summary>
+        Public Sub CierraLiquidacion(ByVal folio As String, ByVal importe As Decimal, ByVal formasPago As DataGridView, ByVal tipo As Integer, ByVal codigoUsuario As String)
+            For Each row As DataGridViewRow In formasPago.Rows
+                Dim monto As Object = row.Cells("IMPORTE").Value
+                If Not IsDBNull(monto) AndAlso monto IsNot Nothing AndAlso Convert.ToDecimal(monto) <> 0 Then
+                    Consultas.Ejecuta(db, "INSERT INTO tblPagosLiquidacion (FOL_LIQ,COD_FRP,IMPORTE,COD_USU,FEC_PAG) VALUES (@p0,@p1,@p2,@p3,NOW())", folio, row.Cells("COD_FRP").Value, monto, codigoUsuario)
+                End If
+            Next
+            Consultas.Ejecuta(db, "UPDATE tblLiquidaciones SET SALDO=SALDO-@p0, EN_RUTA=3 WHERE FOL_LIQ=@p1", importe, folio)
         End Sub
 
+        ''' <summary>Posts a credit (CON_GRL 'ALIQ', COD_CON tipo) of importe to the seller against the settlement.</summary>
         Public Sub GeneraAbonoVendedor(ByVal codigoVendedor As String, ByVal folio As String, ByVal importe As Decimal, ByVal tipo As String)
-            Throw New NotImplementedException("Liquidador.GeneraAbonoVendedor")
+            Consultas.Ejecuta(db, "INSERT INTO tblMovVendedor (COD_VEN,FOL_LIQ,FEC_MOV,CON_GRL,COD_CON,IMPORTE) VALUES (@p0,@p1,NOW(),'ALIQ',@p2,@p3)", codigoVendedor, folio, tipo, importe)
         End Sub
     End Class
 
+    ''' <summary>A settled settlement's report: header, load, amounts and payments, in the report window.</summary>
     Public Class ReporteLiquidacion
+        Private ReadOnly db As DataBase
+        Private ReadOnly folio As String
+
         Public Sub New(ByVal startupPath As String, ByVal folio As String, ByVal companyId As Short, ByVal companiesDB As String)
-            Throw New NotImplementedException("ReporteLiquidacion.New")
+            db = New DataBase(startupPath, companyId, companiesDB)
+            Me.folio = folio
         End Sub
 
         Public Sub Preview()
-            Throw New NotImplementedException("ReporteLiquidacion.Preview")
+            ReportWindow.Preview("Liquidación " & folio, Lineas())
         End Sub
+
+        Private Function Lineas() As List(Of String)
+            Dim texto As New List(Of String)
+            For Each l As DataRow In Consultas.Tabla(db, "SELECT L.FEC_LIQ,L.IMPORTE,L.VTAS_CRED,L.COBRADO,L.SALDO,R.DES_RUTA,V.NOM_VEN,C.DES_CAM FROM tblLiquidaciones L LEFT JOIN tblRutas R ON R.COD_RUTA=L.RUTA LEFT JOIN tblVendedores V ON V.COD_VEN=L.COD_VEN LEFT JOIN tblCamiones C ON C.NUM_CAM=L.COD_VEH WHERE L.FOL_LIQ=@p0", folio).Rows
+                texto.AddRange({"LIQUIDACION DE RUTA", "Folio: " & folio & "   Fecha: " & CDate(l("FEC_LIQ")).ToShortDateString(),
+                                 "Ruta: " & l("DES_RUTA").ToString(), "Vendedor: " & l("NOM_VEN").ToString(), "Vehículo: " & l("DES_CAM").ToString(), "", "CARGA"})
+                For Each c As DataRow In Consultas.Tabla(db, "SELECT C.COD1_ART,A.DES1_ART,C.CANTIDAD,C.PRECIO,C.IMPORTE FROM tblCargas C LEFT JOIN tblCatArticulos A ON A.COD1_ART=C.COD1_ART WHERE C.FOL_LIQ=@p0 ORDER BY C.COD1_ART", folio).Rows
+                    texto.Add(c("COD1_ART").ToString().PadRight(12) & c("DES1_ART").ToString().PadRight(30) & Format(c("CANTIDAD"), "#,##0.00").PadLeft(10) & Format(c("PRECIO"), "#,##0.00").PadLeft(12) & Format(c("IMPORTE"), "#,##0.00").PadLeft(14))
+                Next
+                Dim pagos As DataTable = Consultas.Tabla(db, "SELECT F.DES_FRP,P.IMPORTE FROM tblPagosLiquidacion P LEFT JOIN tblFormasPago F ON F.COD_FRP=P.COD_FRP WHERE P.FOL_LIQ=@p0 ORDER BY P.COD_FRP", folio)
+                Dim entregado As Decimal = 0
+                For Each p As DataRow In pagos.Rows
+                    entregado += CDec(p("IMPORTE"))
+                Next
+                ' Once settled, SALDO = IMPORTE - returns - credit sales - (received - collections).
+                Dim devuelto As Decimal = l("IMPORTE") - l("SALDO") - l("VTAS_CRED") - (entregado - l("COBRADO"))
+                texto.AddRange({"", Importe("Importe de la carga:", l("IMPORTE")), Importe("(-) Devoluciones:", devuelto), Importe("(-) Ventas a crédito:", l("VTAS_CRED")),
+                                 Importe("(+) Cobranza:", l("COBRADO")), Importe("Por liquidar:", l("IMPORTE") - devuelto - l("VTAS_CRED") + l("COBRADO")),
+                                 Importe("(-) Entregado:", entregado), Importe("Faltante:", l("SALDO")), "", "PAGOS"})
+                For Each p As DataRow In pagos.Rows
+                    texto.Add(Importe(p("DES_FRP").ToString(), p("IMPORTE")))
+                Next
+            Next
+            Return texto
+        End Function
+
+        Private Shared Function Importe(ByVal texto As String, ByVal monto As Decimal) As String
+            Return texto.PadRight(28) & monto.ToString("#,##0.00").PadLeft(12)
+        End Function
     End Class
 
+    ''' <summary>The ticket printer: each printed document is appended as text to Impresora.txt in the startup folder.</summary>
     Public Class Printer
+        Public ReadOnly FileName As String
+
         Public Sub New(ByVal startupPath As String)
-            Throw New NotImplementedException("Printer.New")
+            FileName = System.IO.Path.Combine(startupPath, "Impresora.txt")
+        End Sub
+
+        ''' <summary>Prints one document: its lines, then a cut line.</summary>
+        Public Sub Print(ByVal lines As System.Collections.Generic.IEnumerable(Of String))
+            System.IO.File.AppendAllText(FileName, String.Join(Environment.NewLine, lines) & Environment.NewLine & New String("-"c, 40) & Environment.NewLine)
         End Sub
     End Class
 
+    ''' <summary>The settlement ticket: company data, header, detail and footer lines, printed in that order.</summary>
     Public Class TicketLiquidacion
+        Private ReadOnly printer As Printer
+        Private ReadOnly empresa As New List(Of String), encabezado As New List(Of String), pie As New List(Of String)
+        Public ReadOnly Property Detalles As New List(Of String)
+
         Public Sub New(ByVal startupPath As String, ByVal printer As Printer)
-            Throw New NotImplementedException("TicketLiquidacion.New")
+            Me.printer = printer
         End Sub
 
         Public Sub AddDatoEmpresa(ByVal line As String)
-            Throw New NotImplementedException("TicketLiquidacion.AddDatoEmpresa")
+            empresa.Add(line)
         End Sub
 
         Public Sub AddHeaderLine(ByVal line As String)
-            Throw New NotImplementedException("TicketLiquidacion.AddHeaderLine")
+            encabezado.Add(line)
         End Sub
 
-        Public ReadOnly Property Detalles As System.Collections.Generic.List(Of String)
-            Get
-                Throw New NotImplementedException("TicketLiquidacion.Detalles")
-            End Get
-        End Property
-
         Public Sub AddFooterLine(ByVal line As String)
-            Throw New NotImplementedException("TicketLiquidacion.AddFooterLine")
+            pie.Add(line)
         End Sub
 
         Public Sub Print()
-            Throw New NotImplementedException("TicketLiquidacion.Print")
+            printer.Print(empresa.Concat(encabezado).Concat(Detalles).Concat(pie))
         End Sub
     End Class
+
+    ''' <summary>Parameterized SQL (@p0, @p1...) on a company's database.</summary>
+    Friend Module Consultas
+        Private Function Comando(ByVal conn As DbConnection, ByVal sql As String, ByVal valores() As Object) As DbCommand
+            Dim cmd As DbCommand = conn.CreateCommand()
+            cmd.CommandText = sql
+            For i As Integer = 0 To valores.Length - 1
+                Dim p As DbParameter = cmd.CreateParameter()
+                p.ParameterName = "@p" & i
+                p.Value = If(valores(i), DBNull.Value)
+                cmd.Parameters.Add(p)
+            Next
+            conn.Open()
+            Return cmd
+        End Function
+
+        Friend Function Tabla(ByVal db As DataBase, ByVal sql As String, ByVal ParamArray valores() As Object) As DataTable
+            Dim t As New DataTable()
+            Using conn As DbConnection = db.CreateDBConnection(), dr As DbDataReader = Comando(conn, sql, valores).ExecuteReader()
+                t.Load(dr)
+            End Using
+            Return t
+        End Function
+
+        Friend Sub Ejecuta(ByVal db As DataBase, ByVal sql As String, ByVal ParamArray valores() As Object)
+            Using conn As DbConnection = db.CreateDBConnection()
+                Comando(conn, sql, valores).ExecuteNonQuery()
+            End Using
+        End Sub
+    End Module
 
     Public Enum TypeReport
         Detallado
