@@ -14,9 +14,7 @@ Public Class Parametros
         drDataReader = data.ExecuteReader("SELECT FOL_LIQ FROM tblLiquidaciones WHERE EN_RUTA<>3", connection)
         If drDataReader.HasRows = True Then
             MessageBox.Show("No se pueden realizar cambios, ya que hay liquidaciones abiertas", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            ' The item lookup by name ignores case, so this lowercase key still finds
-            ' FunctionUpdate.
-            FunctionsBar.Items("functionupdate").Enabled = False
+            FunctionsBar.Items("FunctionUpdate").Enabled = False
         End If
         connection.Close()
     End Sub
@@ -55,7 +53,7 @@ Public Class Parametros
 
         Select Case e.KeyCode
             Case Keys.F10
-                FunctionsBar_ItemClicked(Me.FunctionsBar, FunctionUpdate)
+                If Me.FunctionUpdate.Enabled Then FunctionsBar_ItemClicked(Me.FunctionsBar, FunctionUpdate)
             Case Keys.F1
                 FunctionsBar_ItemClicked(Me.FunctionsBar, FunctionHelp)
             Case Keys.Escape
