@@ -13,7 +13,8 @@ Public Class CargaTests
         Sql("DELETE FROM tblCatClientes WHERE COD_CLI<>'PUBLIC'")
         Sql("DELETE FROM tblUsuarios WHERE COD_USU<>'SIST'")
         Sql("INSERT INTO tblRutas (COD_RUTA, DES_RUTA) VALUES ('R1', 'NORTE'), ('R2', 'SUR')")
-        Sql("INSERT INTO tblVendedores (COD_VEN, NOM_VEN, COD_TIP, COD_STS) VALUES ('V1', 'JUAN', 1, 1), ('V2', 'OTRO TIPO', 2, 1), ('V3', 'DE BAJA', 1, 2)")
+        Sql("INSERT INTO tblVendedores (COD_VEN, NOM_VEN, COD_TIP, COD_STS, DIR_VEN, TEL_VEN, NUM_CAM, COD_RUTA, COM_VEN, PASS_VEN, COD_USU) VALUES " &
+            "('V1', 'JUAN', 1, 1, '', '', '', '', 0, '', ''), ('V2', 'OTRO TIPO', 2, 1, '', '', '', '', 0, '', ''), ('V3', 'DE BAJA', 1, 2, '', '', '', '', 0, '', '')")
         Sql("INSERT INTO tblCamiones (NUM_CAM, DES_CAM) VALUES ('C1', 'CAMION UNO'), ('C2', 'CAMION DOS')")
         Sql("INSERT INTO tblCatArticulos (COD1_ART, COD2_ART, DES1_ART, IVA_ART) VALUES ('A1', '750A1', 'AGUA', 16), ('B2', NULL, 'BOTANA', 0)")
         Sql("INSERT INTO tblUndCosPreArt (COD1_ART, COD_UND, PRE1_VTA, PRE2_VTA) VALUES ('A1', 'PZA', 10, 9), ('A1', 'CJA', 100, 90), ('B2', 'PZA', 5, 4)")
