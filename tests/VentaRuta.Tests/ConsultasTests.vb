@@ -124,6 +124,7 @@ Public Class ConsultasTests
         Liquidacion("0000000003", Dia2, "R1", "V1", "C2")
         Liquidacion("0000000004", Dia1, "R3", "V1", "C1")
         Liquidacion("0000000005", Fuera, "R1", "V1", "C1")
+        Liquidacion("0000000006", Dia1, "R2", "V2", "C1")
         Archivo("0000000001", Visit("K1", Dia1, {MovementsType.Sale, "V001", 50D, 0}, {MovementsType.Payment, "P001", 20D}),
                 Visit("K2", Dia1, {MovementsType.Sale, "V002", 30D, 1}, {MovementsType.Order, "O001", 40D}))
         Archivo("0000000002", Visit("K1", Dia2, {MovementsType.Sale, "V003", 100D, 0}))
