@@ -108,6 +108,8 @@ Namespace Pacific
 
         Public Sub New(ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
             MyBase.New(startupPath, companyId, companiesDB)
+            Query = "SELECT COD_VEN, NOM_VEN FROM tblVendedores ORDER BY NOM_VEN"
+            Title = "Vendedores"
         End Sub
     End Class
 
@@ -116,6 +118,8 @@ Namespace Pacific
 
         Public Sub New(ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
             MyBase.New(startupPath, companyId, companiesDB)
+            Query = "SELECT COD_TIP, DES_TIP FROM tblTipoVendedor ORDER BY COD_TIP"
+            Title = "Tipos de vendedor"
         End Sub
     End Class
 
@@ -124,6 +128,8 @@ Namespace Pacific
 
         Public Sub New(ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
             MyBase.New(startupPath, companyId, companiesDB)
+            Query = "SELECT COD_USU, NOM_USU FROM tblUsuarios ORDER BY NOM_USU"
+            Title = "Usuarios"
         End Sub
     End Class
 
