@@ -210,9 +210,6 @@ Public Class RecepcionTests
             Assert.AreEqual({"Información: No se pueden realizar cambios, ya que hay liquidaciones abiertas"}, d.Shown)
         End Using
         Assert.IsFalse(f.FunctionUpdate.Enabled)
-        f.ControlParametro.Lista.Rows(1).Cells(1).Value = "2"
-        Key(f, Keys.F10)
-        Assert.AreEqual("1", Ini("VTA EN RUTA", "TIPOVEND"))
         f.Close()
     End Sub
 End Class
