@@ -77,26 +77,14 @@ Public Class ConsultasTests
     Private Shared Function Consultar(ByVal job As Action(Of ConsultaDeLiquidaciones)) As List(Of String())
         Dim menu As MainMenu = Login()
         Dim reportes As New List(Of String())
-        Dim fallo As Exception = Nothing
-        Dim enForm As Action(Of Form) = Sub(f)
-                                            Try
-                                                job(CType(f, ConsultaDeLiquidaciones))
-                                            Catch ex As Exception
-                                                fallo = ex
-                                            End Try
-                                            f.DialogResult = DialogResult.Cancel
-                                        End Sub
         Dim ventana As Action(Of Form) = Sub(f)
                                              Dim lineas As Control = f.Controls("Lineas")
                                              reportes.Add({f.Text}.Concat(If(lineas Is Nothing, New String() {}, lineas.Text.Split({vbCrLf}, StringSplitOptions.None).Skip(1) _
                                                  .Select(Function(l) String.Join(" ", l.Split({" "c}, StringSplitOptions.RemoveEmptyEntries))))).ToArray())
                                              f.DialogResult = DialogResult.OK
                                          End Sub
-        Using New Dialogs(enForm, ventana, ventana, ventana, ventana)
-            Click(menu.mnuLiqCon)
-            menu.Hide()
-        End Using
-        If fallo IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(fallo).Throw()
+        Drive(menu.mnuLiqCon, job, ventana, ventana, ventana, ventana)
+        menu.Hide()
         Return reportes
     End Function
 

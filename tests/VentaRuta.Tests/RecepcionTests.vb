@@ -61,33 +61,14 @@ Public Class RecepcionTests
         file.SaveFile(Carpeta)
     End Sub
 
-    ''' <summary>Runs body on a modal form and closes it; body's failure is kept in failure.</summary>
-    Private Shared Function Checked(Of T As Form)(ByVal body As Action(Of T), ByVal failure As List(Of Exception)) As Action(Of Form)
-        Return Sub(f)
-                   Try
-                       body(CType(f, T))
-                   Catch ex As Exception
-                       failure.Add(ex)
-                   End Try
-                   f.DialogResult = DialogResult.Cancel
-               End Sub
-    End Function
-
     ''' <summary>Opens Almacén > Recepción de ruta, runs body on it, closes it answering Yes; answers, in order, the dialogs
     ''' body opens. Returns every dialog shown after the form but the closing question.</summary>
     Private Shared Function EnRecepcion(ByVal body As Action(Of RecepcionRuta), ByVal ParamArray answers() As Object) As List(Of String)
         Dim menu As MainMenu = Login()
         menu.Hide()
-        Dim failure As New List(Of Exception)
-        Dim queued As New List(Of Object) From {Checked(body, failure)}
-        queued.AddRange(answers)
-        queued.Add(DialogResult.Yes)
-        Using d As New Dialogs(queued.ToArray())
-            Click(menu.mnuAlmRec)
-            If failure.Count > 0 Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure(0)).Throw()
-            Assert.AreEqual("Recepción de Ruta: ¿Deseas salir?", d.Shown.Last())
-            Return d.Shown.Skip(1).Take(d.Shown.Count - 2).ToList()
-        End Using
+        Dim shown As String() = Drive(menu.mnuAlmRec, body, answers.Concat({DialogResult.Yes}).ToArray())
+        Assert.AreEqual("Recepción de Ruta: ¿Deseas salir?", shown.Last())
+        Return shown.Take(shown.Length - 1).ToList()
     End Function
 
     ''' <summary>Article, unit, loaded, sold, exchanged, returned, expected and counted of each row.</summary>
@@ -166,12 +147,7 @@ Public Class RecepcionTests
     Private Shared Function EnParametros(ByVal body As Action(Of Parametros)) As List(Of String)
         Dim menu As MainMenu = Login()
         menu.Hide()
-        Dim failure As New List(Of Exception)
-        Using d As New Dialogs(Checked(body, failure))
-            Click(menu.mnuConPar)
-            If failure.Count > 0 Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure(0)).Throw()
-            Return d.Shown.Skip(1).ToList()
-        End Using
+        Return Drive(menu.mnuConPar, body).ToList()
     End Function
 
     <Test>
