@@ -271,6 +271,8 @@ Public Class LiquidarRuta
         obj = PagoLiquidacion.Instance
         obj.ControlPagoLiquidacion.SetPorLiquidar = "Por Liquidar :" + Me.PorLIquidar.Text
         obj.ShowDialog()
+        ' Mono leaves this form disabled when the modal payment window ends by hiding itself.
+        Me.Enabled = True
         Me.Recibido.Text = obj.ControlPagoLiquidacion.GetTotal
         ' The shortfall is computed before formatting, while Recibido still holds the raw total.
         Me.Faltante.Text = Convert.ToDecimal(Me.PorLIquidar.Text) - Convert.ToDecimal(Me.Recibido.Text)
