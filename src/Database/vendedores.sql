@@ -1,12 +1,55 @@
--- Sellers (only the columns the settlements read; the sellers' issue completes them).
+-- Company: sellers and their types, the rows that tie a seller to movements, users' profiles and menu templates.
+CREATE TABLE tblTipoVendedor (
+  COD_TIP SMALLINT PRIMARY KEY,
+  DES_TIP VARCHAR(30) NOT NULL
+);
 CREATE TABLE tblVendedores (
   COD_VEN VARCHAR(4) PRIMARY KEY,
-  NOM_VEN VARCHAR(100) NOT NULL,
-  COD_TIP SMALLINT NOT NULL,
-  COD_STS SMALLINT NOT NULL
+  NOM_VEN VARCHAR(50) NOT NULL,
+  DIR_VEN VARCHAR(50),
+  TEL_VEN VARCHAR(20),
+  NUM_CAM VARCHAR(10),
+  COD_RUTA VARCHAR(10),
+  COD_TIP SMALLINT,
+  COM_VEN DECIMAL(10,2),
+  PASS_VEN VARCHAR(100),
+  COD_STS SMALLINT,
+  COD_USU VARCHAR(10)
 );
--- Sales on hold (the cut refuses a box that has them; a seller with them cannot be deleted).
+CREATE TABLE tblRenMesas (
+  VENDEDOR VARCHAR(4) NOT NULL
+);
 CREATE TABLE tblVentaEnEspera (
   NUM_CAJ SMALLINT NOT NULL,
-  VEN_CAJ VARCHAR(10) NOT NULL
+  VEN_CAJ VARCHAR(4) NOT NULL
 );
+CREATE TABLE tblRenVentas (
+  COD_VEN VARCHAR(4) NOT NULL
+);
+CREATE TABLE tblEncPedidos (
+  COD_VEN VARCHAR(4) NOT NULL
+);
+CREATE TABLE tblPerfiles (
+  COD_PERFIL SMALLINT PRIMARY KEY,
+  DES_PERFIL VARCHAR(50) NOT NULL
+);
+-- MODULO_EDICION: 10 PV, 11 FF, 20 CP, 30 GT, 40 VR (this program), 50 ED.
+CREATE TABLE tblPlantillaMenus (
+  COD_PERFIL SMALLINT NOT NULL,
+  MODULO_EDICION SMALLINT NOT NULL,
+  ORDEN_MENU INT NOT NULL,
+  NOMBRE_OPCION VARCHAR(50) NOT NULL
+);
+CREATE TABLE tblMenusPV (COD_USUARIO VARCHAR(10) NOT NULL, ORDEN_MENU INT NOT NULL, NOMBRE_OPCION VARCHAR(50) NOT NULL);
+CREATE TABLE tblMenusFF (COD_USUARIO VARCHAR(10) NOT NULL, ORDEN_MENU INT NOT NULL, NOMBRE_OPCION VARCHAR(50) NOT NULL);
+CREATE TABLE tblMenusCP (COD_USUARIO VARCHAR(10) NOT NULL, ORDEN_MENU INT NOT NULL, NOMBRE_OPCION VARCHAR(50) NOT NULL);
+CREATE TABLE tblMenusGT (COD_USUARIO VARCHAR(10) NOT NULL, ORDEN_MENU INT NOT NULL, NOMBRE_OPCION VARCHAR(50) NOT NULL);
+CREATE TABLE tblMenusED (COD_USUARIO VARCHAR(10) NOT NULL, ORDEN_MENU INT NOT NULL, NOMBRE_OPCION VARCHAR(50) NOT NULL);
+-- SIST's profile, whose template gives a new user of it every item of this program's main menu.
+INSERT INTO tblPerfiles VALUES (1, 'ADMINISTRADOR');
+INSERT INTO tblPlantillaMenus (COD_PERFIL, MODULO_EDICION, ORDEN_MENU, NOMBRE_OPCION) VALUES
+  (1,40,1,'mnuFile'),(1,40,2,'mnuFileOpe'),(1,40,3,'mnuFileExi'),(1,40,4,'mnuLiq'),(1,40,5,'mnuLiqSal'),
+  (1,40,6,'mnuLiqLiq'),(1,40,7,'mnuLiqCor'),(1,40,8,'mnuLiqArq'),(1,40,9,'mnuLiqCon'),(1,40,10,'mnuLiqRegMov'),
+  (1,40,11,'mnuAlm'),(1,40,12,'mnuAlmCam'),(1,40,13,'mnuAlmRec'),(1,40,14,'mnuCon'),(1,40,15,'mnuConVeh'),
+  (1,40,16,'mnuConRut'),(1,40,17,'mnuConVen'),(1,40,18,'mnuConRep'),(1,40,19,'mnuConPar'),(1,40,20,'mnuSis'),
+  (1,40,21,'mnuSisUsuarios'),(1,40,22,'mnuSisMnu');
