@@ -60,15 +60,15 @@ Namespace Pacific
             For Each row As DataGridViewRow In formasPago.Rows
                 Dim monto As Object = row.Cells("IMPORTE").Value
                 If Not IsDBNull(monto) AndAlso monto IsNot Nothing AndAlso Convert.ToDecimal(monto) <> 0 Then
-                    Consultas.Ejecuta(db, "INSERT INTO tblPagosLiquidacion (FOL_LIQ,COD_FRP,IMPORTE,COD_USU,FEC_PAG) VALUES (@p0,@p1,@p2,@p3,NOW())", folio, row.Cells("COD_FRP").Value, monto, codigoUsuario)
+                    db.Execute("INSERT INTO tblPagosLiquidacion (FOL_LIQ,COD_FRP,IMPORTE,COD_USU,FEC_PAG) VALUES (@p0,@p1,@p2,@p3,NOW())", folio, row.Cells("COD_FRP").Value, monto, codigoUsuario)
                 End If
             Next
-            Consultas.Ejecuta(db, "UPDATE tblLiquidaciones SET SALDO=SALDO-@p0, EN_RUTA=3 WHERE FOL_LIQ=@p1", importe, folio)
+            db.Execute("UPDATE tblLiquidaciones SET SALDO=SALDO-@p0, EN_RUTA=3 WHERE FOL_LIQ=@p1", importe, folio)
         End Sub
 
         ''' <summary>Posts a credit (CON_GRL 'ALIQ', COD_CON tipo) of importe to the seller against the settlement.</summary>
         Public Sub GeneraAbonoVendedor(ByVal codigoVendedor As String, ByVal folio As String, ByVal importe As Decimal, ByVal tipo As String)
-            Consultas.Ejecuta(db, "INSERT INTO tblMovVendedor (COD_VEN,FOL_LIQ,FEC_MOV,CON_GRL,COD_CON,IMPORTE) VALUES (@p0,@p1,NOW(),'ALIQ',@p2,@p3)", codigoVendedor, folio, tipo, importe)
+            db.Execute("INSERT INTO tblMovVendedor (COD_VEN,FOL_LIQ,FEC_MOV,CON_GRL,COD_CON,IMPORTE) VALUES (@p0,@p1,NOW(),'ALIQ',@p2,@p3)", codigoVendedor, folio, tipo, importe)
         End Sub
     End Class
 
@@ -88,13 +88,13 @@ Namespace Pacific
 
         Private Function Lineas() As List(Of String)
             Dim texto As New List(Of String)
-            For Each l As DataRow In Consultas.Tabla(db, "SELECT L.FEC_LIQ,L.IMPORTE,L.VTAS_CRED,L.COBRADO,L.SALDO,R.DES_RUTA,V.NOM_VEN,C.DES_CAM FROM tblLiquidaciones L LEFT JOIN tblRutas R ON R.COD_RUTA=L.RUTA LEFT JOIN tblVendedores V ON V.COD_VEN=L.COD_VEN LEFT JOIN tblCamiones C ON C.NUM_CAM=L.COD_VEH WHERE L.FOL_LIQ=@p0", folio).Rows
+            For Each l As DataRow In db.Rows("SELECT L.FEC_LIQ,L.IMPORTE,L.VTAS_CRED,L.COBRADO,L.SALDO,R.DES_RUTA,V.NOM_VEN,C.DES_CAM FROM tblLiquidaciones L LEFT JOIN tblRutas R ON R.COD_RUTA=L.RUTA LEFT JOIN tblVendedores V ON V.COD_VEN=L.COD_VEN LEFT JOIN tblCamiones C ON C.NUM_CAM=L.COD_VEH WHERE L.FOL_LIQ=@p0", folio).Rows
                 texto.AddRange({"LIQUIDACION DE RUTA", "Folio: " & folio & "   Fecha: " & CDate(l("FEC_LIQ")).ToShortDateString(),
                                  "Ruta: " & l("DES_RUTA").ToString(), "Vendedor: " & l("NOM_VEN").ToString(), "Vehículo: " & l("DES_CAM").ToString(), "", "CARGA"})
-                For Each c As DataRow In Consultas.Tabla(db, "SELECT C.COD1_ART,A.DES1_ART,C.CANTIDAD,C.PRECIO,C.IMPORTE FROM tblCargas C LEFT JOIN tblCatArticulos A ON A.COD1_ART=C.COD1_ART WHERE C.FOL_LIQ=@p0 ORDER BY C.COD1_ART", folio).Rows
+                For Each c As DataRow In db.Rows("SELECT C.COD1_ART,A.DES1_ART,C.CANTIDAD,C.PRECIO,C.IMPORTE FROM tblCargas C LEFT JOIN tblCatArticulos A ON A.COD1_ART=C.COD1_ART WHERE C.FOL_LIQ=@p0 ORDER BY C.COD1_ART", folio).Rows
                     texto.Add(c("COD1_ART").ToString().PadRight(12) & c("DES1_ART").ToString().PadRight(30) & Format(c("CANTIDAD"), "#,##0.00").PadLeft(10) & Format(c("PRECIO"), "#,##0.00").PadLeft(12) & Format(c("IMPORTE"), "#,##0.00").PadLeft(14))
                 Next
-                Dim pagos As DataTable = Consultas.Tabla(db, "SELECT F.DES_FRP,P.IMPORTE FROM tblPagosLiquidacion P LEFT JOIN tblFormasPago F ON F.COD_FRP=P.COD_FRP WHERE P.FOL_LIQ=@p0 ORDER BY P.COD_FRP", folio)
+                Dim pagos As DataTable = db.Rows("SELECT F.DES_FRP,P.IMPORTE FROM tblPagosLiquidacion P LEFT JOIN tblFormasPago F ON F.COD_FRP=P.COD_FRP WHERE P.FOL_LIQ=@p0 ORDER BY P.COD_FRP", folio)
                 Dim entregado As Decimal = 0
                 For Each p As DataRow In pagos.Rows
                     entregado += CDec(p("IMPORTE"))
@@ -156,36 +156,6 @@ Namespace Pacific
             printer.Print(empresa.Concat(encabezado).Concat(Detalles).Concat(pie))
         End Sub
     End Class
-
-    ''' <summary>Parameterized SQL (@p0, @p1...) on a company's database.</summary>
-    Friend Module Consultas
-        Private Function Comando(ByVal conn As DbConnection, ByVal sql As String, ByVal valores() As Object) As DbCommand
-            Dim cmd As DbCommand = conn.CreateCommand()
-            cmd.CommandText = sql
-            For i As Integer = 0 To valores.Length - 1
-                Dim p As DbParameter = cmd.CreateParameter()
-                p.ParameterName = "@p" & i
-                p.Value = If(valores(i), DBNull.Value)
-                cmd.Parameters.Add(p)
-            Next
-            conn.Open()
-            Return cmd
-        End Function
-
-        Friend Function Tabla(ByVal db As DataBase, ByVal sql As String, ByVal ParamArray valores() As Object) As DataTable
-            Dim t As New DataTable()
-            Using conn As DbConnection = db.CreateDBConnection(), dr As DbDataReader = Comando(conn, sql, valores).ExecuteReader()
-                t.Load(dr)
-            End Using
-            Return t
-        End Function
-
-        Friend Sub Ejecuta(ByVal db As DataBase, ByVal sql As String, ByVal ParamArray valores() As Object)
-            Using conn As DbConnection = db.CreateDBConnection()
-                Comando(conn, sql, valores).ExecuteNonQuery()
-            End Using
-        End Sub
-    End Module
 
     Public Enum TypeReport
         Detallado
