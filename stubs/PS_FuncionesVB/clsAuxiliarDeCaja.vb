@@ -1,6 +1,4 @@
 ' Stand-in for the maker's PS_FuncionesVB library: the cash cut of a box (the steps Cortes' obsolete HacerCorte spells out).
-Imports MySqlConnector
-
 Namespace PS_FuncionesVB
 
     Public Class clsAuxiliarDeCaja
@@ -113,27 +111,12 @@ Namespace PS_FuncionesVB
     ''' <summary>Parameterized SQL (@p0, @p1...) on a company connection string.</summary>
     Friend Module Datos
         Friend Function Tabla(ByVal conexion As String, ByVal sql As String, ByVal ParamArray valores() As Object) As DataTable
-            Dim table As New DataTable()
-            Using conn As New MySqlConnection(conexion), dr As DbDataReader = Comando(conn, sql, valores).ExecuteReader()
-                table.Load(dr)
-            End Using
-            Return table
+            Return New Pacific.DataBase("", conexion, "").Rows(sql, valores)
         End Function
 
         Friend Sub Ejecuta(ByVal conexion As String, ByVal sql As String, ByVal ParamArray valores() As Object)
-            Using conn As New MySqlConnection(conexion)
-                Comando(conn, sql, valores).ExecuteNonQuery()
-            End Using
+            Call New Pacific.DataBase("", conexion, "").Execute(sql, valores)
         End Sub
-
-        Private Function Comando(ByVal conn As MySqlConnection, ByVal sql As String, ByVal valores() As Object) As MySqlCommand
-            Dim cmd As New MySqlCommand(sql, conn)
-            For i As Integer = 0 To valores.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
-            conn.Open()
-            Return cmd
-        End Function
 
         ''' <summary>Totals by payment form (COD_FRP, TOTAL) of the movements stamped with a cut's folio (its letter names the level).</summary>
         Friend Function Desglose(ByVal conexion As String, ByVal folio As String) As DataTable

@@ -1,4 +1,4 @@
-' Stand-in for the maker's PS_FuncionesVB library: views of a cut's breakdown (a plain read-only window).
+' Stand-in for the maker's PS_FuncionesVB library: views of a cut's breakdown (in the plain report window).
 Namespace PS_FuncionesVB
 
     Public Class clsDesgloseMonedas
@@ -22,11 +22,7 @@ Namespace PS_FuncionesVB
 
         Private Shared Sub Ver(ByVal folio As String, ByVal caja As String, ByVal usuario As String, ByVal lineas As List(Of String))
             lineas.InsertRange(0, {"Corte " & folio, "Caja: " & caja, "Usuario: " & usuario, ""})
-            Using form As New Form With {.Text = "Desglose del corte", .ClientSize = New Size(420, 360)},
-                  texto As New TextBox With {.Multiline = True, .ReadOnly = True, .ScrollBars = ScrollBars.Vertical, .Dock = DockStyle.Fill, .Text = String.Join(vbCrLf, lineas)}
-                form.Controls.Add(texto)
-                form.ShowDialog()
-            End Using
+            Pacific.ReportWindow.Preview("Desglose del corte", lineas)
         End Sub
     End Class
 

@@ -110,17 +110,18 @@ Namespace Pacific
         ''' <summary>Runs sql with its values given as @p0, @p1...; returns the rows affected.</summary>
         Public Function Execute(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
             Using conn As DbConnection = CreateDBConnection()
-                conn.Open()
                 Return Command(conn, sql, values).ExecuteNonQuery()
             End Using
         End Function
 
-        Private Shared Function Command(ByVal conn As DbConnection, ByVal sql As String, ByVal values() As Object) As DbCommand
+        ''' <summary>A command on conn (opened when closed), its values given as @p0, @p1...</summary>
+        Friend Shared Function Command(ByVal conn As DbConnection, ByVal sql As String, ByVal ParamArray values() As Object) As DbCommand
             Dim cmd As DbCommand = conn.CreateCommand()
             cmd.CommandText = sql
             For i As Integer = 0 To values.Length - 1
                 AddParameter(cmd, "@p" & i, values(i))
             Next
+            If conn.State <> ConnectionState.Open Then conn.Open()
             Return cmd
         End Function
     End Class
