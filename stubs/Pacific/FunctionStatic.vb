@@ -68,15 +68,14 @@ Namespace Pacific
     ''' </summary>
     Public Function FolioRuta(ByVal incrementa As Boolean, ByVal ruta As Object, ByVal tipo As TypeFolio, ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String) As String
         Dim column As String = {"FOL_VTA", "FOL_PAG", "FOL_PED", "FOL_DEV", "FOL_CAM"}(tipo)
-        Using conn As DbConnection = New DataBase(startupPath, companyId, companiesDB).CreateDBConnection()
-            Dim folio As String = Convert.ToString(Sql.Command(conn, "SELECT " & column & " FROM tblRutas WHERE COD_RUTA=@p0", Convert.ToString(ruta)).ExecuteScalar())
-            If incrementa AndAlso folio.Length > 3 Then
-                Dim number As String = folio.Substring(3)
-                Dim siguiente As String = folio.Substring(0, 3) & (CLng(number) + 1).ToString().PadLeft(number.Length, "0"c)
-                Sql.Command(conn, "UPDATE tblRutas SET " & column & "=@p1 WHERE COD_RUTA=@p0", Convert.ToString(ruta), siguiente).ExecuteNonQuery()
-            End If
-            Return folio
-        End Using
+        Dim db As New DataBase(startupPath, companyId, companiesDB)
+        Dim rows As DataTable = db.Rows("SELECT " & column & " FROM tblRutas WHERE COD_RUTA=@p0", Convert.ToString(ruta))
+        Dim folio As String = If(rows.Rows.Count > 0, Convert.ToString(rows.Rows(0)(0)), "")
+        If incrementa AndAlso folio.Length > 3 Then
+            Dim number As String = folio.Substring(3)
+            db.Execute("UPDATE tblRutas SET " & column & "=@p1 WHERE COD_RUTA=@p0", Convert.ToString(ruta), folio.Substring(0, 3) & (CLng(number) + 1).ToString().PadLeft(number.Length, "0"c))
+        End If
+        Return folio
     End Function
     End Module
 End Namespace

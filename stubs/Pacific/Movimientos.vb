@@ -473,36 +473,15 @@ Namespace Pacific
         End Property
     End Class
 
-    ''' <summary>Commands with their values as parameters @p0, @p1...</summary>
-    Friend Module Sql
-        ''' <summary>A command on conn, which it opens when closed.</summary>
-        Friend Function Command(ByVal conn As DbConnection, ByVal text As String, ByVal ParamArray values() As Object) As DbCommand
-            Dim cmd As DbCommand = conn.CreateCommand()
-            cmd.CommandText = text
-            For i As Integer = 0 To values.Length - 1
-                Dim p As DbParameter = cmd.CreateParameter()
-                p.ParameterName = "@p" & i
-                p.Value = If(values(i), DBNull.Value)
-                cmd.Parameters.Add(p)
-            Next
-            If conn.State <> ConnectionState.Open Then conn.Open()
-            Return cmd
-        End Function
-    End Module
-
     ''' <summary>A seller's name and route (tblVendedores).</summary>
     Public Class Vendedor
         Public ReadOnly Nombre, Ruta As String
 
         Public Sub New(ByVal codigoVendedor As String, ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
-            Using conn As DbConnection = New DataBase(startupPath, companyId, companiesDB).CreateDBConnection()
-                Using dr As DbDataReader = Sql.Command(conn, "SELECT NOM_VEN, COD_RUTA FROM tblVendedores WHERE COD_VEN=@p0", codigoVendedor).ExecuteReader()
-                    If dr.Read() Then
-                        Nombre = Convert.ToString(dr("NOM_VEN"))
-                        Ruta = Convert.ToString(dr("COD_RUTA"))
-                    End If
-                End Using
-            End Using
+            Dim rows As DataTable = New DataBase(startupPath, companyId, companiesDB).Rows("SELECT NOM_VEN, COD_RUTA FROM tblVendedores WHERE COD_VEN=@p0", codigoVendedor)
+            If rows.Rows.Count = 0 Then Return
+            Nombre = Convert.ToString(rows.Rows(0)("NOM_VEN"))
+            Ruta = Convert.ToString(rows.Rows(0)("COD_RUTA"))
         End Sub
     End Class
 
