@@ -75,6 +75,34 @@ Public Class MovimientosTests
         Return String.Join("|", columns.Select(Function(c) Convert.ToString(f.DataGrid(c, row).Value)))
     End Function
 
+    ''' <summary>Answers a search window: filters by text and picks the first row.</summary>
+    Private Shared Function Pick(ByVal text As String) As Action(Of Form)
+        Return Sub(w)
+                   w.Controls("Filtro").Text = text
+                   Key(w.Controls("Grid"), Keys.Enter)
+               End Sub
+    End Function
+
+    <Test>
+    Public Sub MenuOpensTheScreenAfterThePromptWithTheSettlementsOnRoute()
+        Dim menu As MainMenu = Login()
+        Dim listed As String = Nothing
+        Dim prompt As Action(Of Form) = Sub(w)
+                                            w.Controls("Usuario").Text = "SIST"
+                                            w.Controls("Password").Text = "sist"
+                                            w.DialogResult = DialogResult.OK
+                                        End Sub
+        Dim screen As Action(Of Form) = Sub(w)
+                                            listed = String.Join("|", CType(w, RegistraMovimientos).FolioLiquidaciones.Items.Cast(Of Object))
+                                            w.DialogResult = DialogResult.Cancel
+                                        End Sub
+        Using d As New Dialogs(prompt, screen)
+            Click(menu.mnuLiqRegMov)
+        End Using
+        Assert.AreEqual(Liq, listed)
+        menu.Hide()
+    End Sub
+
     <Test>
     Public Sub SaleIsSavedIntoTheFileWithItsVisitAndShownAgain()
         Dim f As RegistraMovimientos = Open()
@@ -99,6 +127,111 @@ Public Class MovimientosTests
         Application.DoEvents()
         Assert.AreEqual({"1MV0000001", "MC1", "CLIENTE UNO", "Crédito"}, {f.Folio.Text, f.Cliente.Text, f.NombreCliente.Text, f.TipoVenta.Text})
         Assert.AreEqual("2.00|MA1|PZA|10.0000", Cells(f, 0, "Cantidad", "Articulo", "Unidad", "Precio"))
+        f.Close()
+    End Sub
+
+    <Test>
+    Public Sub SaleRefusesUnknownAndGeneralCustomersAndGoodsNotLoaded()
+        Dim f As RegistraMovimientos = Open()
+        Using d As New Dialogs(DialogResult.OK, DialogResult.OK, DialogResult.OK, DialogResult.OK, DialogResult.No)
+            Customer(f, "NADIE")
+            Row(f, "2", "MA1")
+            Key(f, Keys.F10)
+            Customer(f, "PUBLIC")
+            Key(f, Keys.F10)
+            Customer(f, "MC1")
+            Row(f, "1", "MA2")
+            f.Refresh()
+            Assert.AreEqual({"Información: El cliente no existe", "Información: El cliente no existe", "Información: El cliente debe ser diferente de PUBLIC",
+                             "Información: El cliente debe ser diferente de PUBLIC", "Información: No existe el articulo MA2 con la unidad PZA , ¿Desea seleccionar otra unidad?"}, d.Shown)
+        End Using
+        Assert.AreEqual(0, Archivo().GetVentas().Count)
+        Assert.AreEqual("1MV0000001", Sql("SELECT FOL_VTA FROM tblRutas WHERE COD_RUTA='MR'"))
+        Assert.AreEqual(2, f.DataGrid.Rows.Count)
+        Key(f, Keys.F10)
+        Dim venta As Pacific.Venta = Archivo().GetVentas().Item(0)
+        Assert.AreEqual("MC1 MA1 20", venta.CodigoCliente & " " & venta.Detalles.Single().CodigoArticulo & " " & venta.Total.ToString("0.##"))
+        f.Close()
+    End Sub
+
+    <Test>
+    Public Sub PaymentListsOpenChargesAndCapsEachAmountAtItsBalance()
+        Sql("DELETE FROM tblConceptos WHERE COD_CON IN ('MFA','MCR')")
+        Sql("INSERT INTO tblConceptos VALUES ('MFA','FACTURA','CCLI',''),('MCR','NOTA A CREDITO','CCLI','C/CR')")
+        Sql("DELETE FROM tblEncCargosAbonos WHERE COD_CLI='MC1'")
+        Sql("INSERT INTO tblEncCargosAbonos (COD_CLI,COD_CON,FOL_DOC,FEC_DOC,SAL_DOC,COD_STS) VALUES ('MC1','MFA','MD1','2026-01-01',100,1),('MC1','MCR','MD2','2026-01-02',50,1),('MC1','MFA','MD3','2026-01-03',30,2),('MC1','MFA','MD4','2026-01-04',0,1)")
+        Sql("DELETE FROM tblRenCargosAbonos WHERE FOL_DOC='MD2'")
+        Sql("INSERT INTO tblRenCargosAbonos VALUES ('MD2','MN2')")
+        Sql("DELETE FROM tblNotasPorFactura WHERE FOLIO_NV IN ('MD1','MN2')")
+        Sql("INSERT INTO tblNotasPorFactura VALUES ('MD1','MF1'),('MN2','MF2')")
+        Dim f As RegistraMovimientos = Open(1)
+        Assert.AreEqual("3MV0000001", f.Folio.Text)
+        Customer(f, "MC1")
+        Assert.AreEqual({"FACTURA|MD1|MF1|100.00|0.00", "NOTA A CREDITO|MD2|MF2|50.00|0.00"},
+                        Enumerable.Range(0, f.DataGrid.Rows.Count).Select(Function(r) Cells(f, r, "Concepto", "FolioDocumento", "FolioFactura", "Saldo", "Abono")).ToArray())
+        Edit(f, "Abono", 0, "150")
+        Edit(f, "Abono", 1, "20")
+        Key(f, Keys.F10)
+        Dim pago As Pacific.Pago = Archivo().GetPagos().Item(0)
+        Assert.AreEqual("3MV0000001 MC1 120", pago.Folio & " " & pago.CodigoCliente & " " & pago.Total.ToString("0.##"))
+        Assert.AreEqual("100.00 MD1|20.00 MD2", String.Join("|", pago.Detalles.Select(Function(x) x.Abono & " " & x.FolioReferencia)))
+        Assert.AreEqual("MV", Archivo().Data.Tables("Visitas").Rows(0)("IdSeller"))
+        Assert.AreEqual("3MV0000002", Sql("SELECT FOL_PAG FROM tblRutas WHERE COD_RUTA='MR'"))
+        f.Close()
+    End Sub
+
+    <Test>
+    Public Sub OrderReturnAndExchangeShareTheVisitAndAreReloadedFromTheFile()
+        Dim f As RegistraMovimientos = Open(2)
+        Using d As New Dialogs(DialogResult.No)
+            Customer(f, "MC1")
+            Row(f, "3", "MA2")
+            Key(f, Keys.F10)
+            f.Registro.SelectedIndex = 3
+            Customer(f, "MC1")
+            Row(f, "1", "MA1")
+            Key(f, Keys.F10)
+            f.Registro.SelectedIndex = 4
+            Customer(f, "MC1")
+            Row(f, "1", "MA2")
+            f.Refresh()
+            Row(f, "1", "MA1")
+            Key(f, Keys.F10)
+            Assert.AreEqual(1, d.Shown.Count)
+        End Using
+        Dim file As Pacific.ReadXmlVentaRuta = Archivo()
+        Dim pedido As Pacific.Pedido = file.GetPedidos().Item(0)
+        Assert.AreEqual("2MV0000001 MC1 15 MA2", pedido.Folio & " " & pedido.CodigoCliente & " " & pedido.Total.ToString("0.##") & " " & pedido.Detalles.Single().CodigoArticulo)
+        Dim devolucion As Pacific.Devolucion = file.GetDevoluciones().Item(0)
+        Assert.AreEqual("4MV0000001 10 MA1", devolucion.Folio & " " & devolucion.Total.ToString("0.##") & " " & devolucion.Detalles.Single().CodigoArticulo)
+        Dim intercambio As Pacific.Intercambio = file.GetIntercambios().Item(0)
+        Assert.AreEqual("5MV0000001 MA1", intercambio.Folio & " " & intercambio.Detalles.Single().CodigoArticulo)
+        Assert.AreEqual(3, file.Data.Tables("Visitas").Rows.Cast(Of DataRow).Single()("MovementNumber"))
+        Assert.AreEqual("2MV0000002|4MV0000002|5MV0000002", Sql("SELECT CONCAT_WS('|',FOL_PED,FOL_DEV,FOL_CAM) FROM tblRutas WHERE COD_RUTA='MR'"))
+        f.Close()
+        Dim g As RegistraMovimientos = Open(3)
+        Assert.AreEqual("4MV0000001", g.ListView.Items.Cast(Of ListViewItem).Single().Text)
+        g.Registro.SelectedIndex = 2
+        Assert.AreEqual("2MV0000001", g.ListView.Items.Cast(Of ListViewItem).Single().Text)
+        g.ListView.Items(0).Selected = True
+        Application.DoEvents()
+        Assert.AreEqual("3.00|MA2|PZA|5.0000", Cells(g, 0, "Cantidad", "Articulo", "Unidad", "Precio"))
+        g.Close()
+    End Sub
+
+    <Test>
+    Public Sub SearchesFillCustomerAndArticleAndF2Clears()
+        Dim f As RegistraMovimientos = Open()
+        Using d As New Dialogs(Pick("CLIENTE DOS"), Pick("ARTICULO UNO"))
+            Key(f, Keys.F6)
+            Assert.AreEqual({"MC2", "CLIENTE DOS"}, {f.Cliente.Text, f.NombreCliente.Text})
+            f.DataGrid.CurrentCell = f.DataGrid("Articulo", 0)
+            Key(f, Keys.F7)
+        End Using
+        Assert.AreEqual("1.00|MA1|PZA|10.0000", Cells(f, 0, "Cantidad", "Articulo", "Unidad", "Precio"))
+        Assert.AreEqual("10.00", f.Total.Text)
+        Key(f, Keys.F2)
+        Assert.AreEqual({"", "0.00", "1"}, {f.Cliente.Text, f.Total.Text, f.DataGrid.Rows.Count.ToString()})
         f.Close()
     End Sub
 End Class
