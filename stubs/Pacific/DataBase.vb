@@ -115,7 +115,7 @@ Namespace Pacific
         End Function
 
         ''' <summary>A command on conn (opened when closed), its values given as @p0, @p1...</summary>
-        Friend Shared Function Command(ByVal conn As DbConnection, ByVal sql As String, ByVal ParamArray values() As Object) As DbCommand
+        Private Shared Function Command(ByVal conn As DbConnection, ByVal sql As String, ByVal ParamArray values() As Object) As DbCommand
             Dim cmd As DbCommand = conn.CreateCommand()
             cmd.CommandText = sql
             For i As Integer = 0 To values.Length - 1

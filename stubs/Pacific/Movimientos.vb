@@ -479,14 +479,10 @@ Namespace Pacific
         Public ReadOnly Nombre, Ruta As String
 
         Public Sub New(ByVal codigoVendedor As String, ByVal startupPath As String, ByVal companyId As Short, ByVal companiesDB As String)
-            Using conn As DbConnection = New DataBase(startupPath, companyId, companiesDB).CreateDBConnection()
-                Using dr As DbDataReader = DataBase.Command(conn, "SELECT NOM_VEN, COD_RUTA FROM tblVendedores WHERE COD_VEN=@p0", codigoVendedor).ExecuteReader()
-                    If dr.Read() Then
-                        Nombre = Convert.ToString(dr("NOM_VEN"))
-                        Ruta = Convert.ToString(dr("COD_RUTA"))
-                    End If
-                End Using
-            End Using
+            Dim rows As DataTable = New DataBase(startupPath, companyId, companiesDB).Rows("SELECT NOM_VEN, COD_RUTA FROM tblVendedores WHERE COD_VEN=@p0", codigoVendedor)
+            If rows.Rows.Count = 0 Then Return
+            Nombre = Convert.ToString(rows.Rows(0)("NOM_VEN"))
+            Ruta = Convert.ToString(rows.Rows(0)("COD_RUTA"))
         End Sub
     End Class
 
