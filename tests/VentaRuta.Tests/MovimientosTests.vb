@@ -75,14 +75,6 @@ Public Class MovimientosTests
         Return String.Join("|", columns.Select(Function(c) Convert.ToString(f.DataGrid(c, row).Value)))
     End Function
 
-    ''' <summary>Answers a search window: filters by text and picks the first row.</summary>
-    Private Shared Function Pick(ByVal text As String) As Action(Of Form)
-        Return Sub(w)
-                   w.Controls("Filtro").Text = text
-                   Key(w.Controls("Grid"), Keys.Enter)
-               End Sub
-    End Function
-
     <Test>
     Public Sub MenuOpensTheScreenAfterThePromptWithTheSettlementsOnRoute()
         Dim menu As MainMenu = Login()
