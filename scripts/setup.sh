@@ -2,6 +2,7 @@
 # Installs what the program needs (Debian's packages) when missing, starts MariaDB and creates its user.
 # Usage: scripts/setup.sh [fresh] DELFIN_DB COMPANY_DB   (fresh drops and recreates both databases)
 set -euo pipefail
+export LC_ALL=C  # the schema files load in name order
 cd "$(dirname "$0")/.."
 need=""
 command -v mono >/dev/null || need="$need mono-complete"
