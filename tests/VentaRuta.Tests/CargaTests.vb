@@ -3,7 +3,7 @@ Imports VentaRuta.Controles
 
 ''' <summary>Issue 5: Registro de carga and Carga de camión, a settlement is created and goes on route.</summary>
 Public Class CargaTests
-    Private ReadOnly pathXml As String = Path.Combine(Path.GetTempPath(), "vr_i5_xml", "liq")
+    Private ReadOnly pathXml As String = Path.Combine(Application.StartupPath, "RutasCarga", "liq")
 
     <SetUp>
     Public Sub Catalogos()

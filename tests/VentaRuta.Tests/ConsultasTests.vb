@@ -3,7 +3,7 @@ Imports Pacific
 
 ''' <summary>Issue 10: Liquidaciones > Consultas, the five settlement reports (F10 previews the chosen one).</summary>
 Public Class ConsultasTests
-    Private ReadOnly pathXml As String = Path.Combine(Path.GetTempPath(), "vr_i10_xml")
+    Private ReadOnly pathXml As String = Path.Combine(Application.StartupPath, "RutasConsultas")
     Private Shared ReadOnly Dia1 As New Date(2026, 3, 2), Dia2 As New Date(2026, 3, 3), Fuera As New Date(2026, 3, 9)
 
     <SetUp>

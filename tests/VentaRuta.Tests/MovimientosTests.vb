@@ -6,6 +6,7 @@ Public Class MovimientosTests
     ''' MA1 is sold by PZA (10) and CAJ (100), MA2 (not loaded) by PZA (5); customers MC1, MC2 and PUBLIC.</summary>
     <SetUp>
     Public Sub OnRoute()
+        Pacific.FunctionStatic.WriteIni("VTA EN RUTA", "PATHXML", IO.Path.Combine(Application.StartupPath, "RutasMov"), Application.StartupPath)
         Login().Hide()
         Sql("DELETE FROM tblRutas WHERE COD_RUTA='MR'")
         Sql("INSERT INTO tblRutas VALUES ('MR','RUTA MOV',0,'MV','1MV0000001','2MV0000001','3MV0000001','4MV0000001','5MV0000001')")
