@@ -38,19 +38,8 @@ Public Class SisLogin
 
     Private Sub Accept_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Accept.Click
         Dim db As New Pacific.DataBase(Application.StartupPath, Company.Id, Company.CompaniesDBConnection)
-        Dim row As DataRow = Nothing
-        Using conn As Common.DbConnection = db.CreateDBConnection()
-            Dim cmd As Common.DbCommand = conn.CreateCommand()
-            cmd.CommandText = "SELECT ESTATUS, PASS1_USU FROM tblUsuarios WHERE COD_USU=@usu"
-            Dim p As Common.DbParameter = cmd.CreateParameter()
-            p.ParameterName = "@usu"
-            p.Value = CodUser
-            cmd.Parameters.Add(p)
-            conn.Open()
-            Dim table As New DataTable
-            table.Load(cmd.ExecuteReader())
-            If table.Rows.Count > 0 Then row = table.Rows(0)
-        End Using
+        Dim table As DataTable = db.Rows("SELECT ESTATUS, PASS1_USU FROM tblUsuarios WHERE COD_USU=@p0", CodUser)
+        Dim row As DataRow = If(table.Rows.Count > 0, table.Rows(0), Nothing)
         Dim caption As String = ReadIni("MENSAJE", "MSG07", Application.StartupPath)
         If row Is Nothing Then
             MessageBox.Show(ReadIni("MENSAJE", "GRL02", Application.StartupPath), caption, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)

@@ -26,14 +26,9 @@ Namespace Axdlf_Controles
         ''' <summary>(Re)reads the list from Query.</summary>
         Public Sub Rellena()
             Lista.Items.Clear()
-            Using conn As New MySqlConnector.MySqlConnection(ConnectionString)
-                conn.Open()
-                Using dr As DbDataReader = New MySqlConnector.MySqlCommand(Query, conn).ExecuteReader()
-                    While dr.Read()
-                        Lista.Items.Add(New Pacific.ItemData(Convert.ToString(dr(1)), Convert.ToString(dr(0))))
-                    End While
-                End Using
-            End Using
+            For Each row As DataRow In New Pacific.DataBase("", ConnectionString, "").Rows(Query).Rows
+                Lista.Items.Add(New Pacific.ItemData(Convert.ToString(row(1)), Convert.ToString(row(0))))
+            Next
         End Sub
 
         ''' <summary>Selects the item of that code (none when no item has it).</summary>

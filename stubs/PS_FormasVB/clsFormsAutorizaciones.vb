@@ -1,7 +1,6 @@
 ' Stand-in for the maker's PS_FormasVB library: the sign-in prompts (a small modal dialog of user code and
 ' password, checked against tblUsuarios.PASS2_USU and the option's right in the company's tblMenusVR), and the
 ' cash-box prompt, which also picks a free cash box of the asked kind and marks it in use.
-Imports MySqlConnector
 
 Namespace PS_FormasVB
 
@@ -24,16 +23,10 @@ Namespace PS_FormasVB
         Public Sub MostrarCajaPuntoDeVenta(ByVal startupPath As String, ByVal connectionString As String, ByVal providerDB As Byte, ByVal dependencia As Boolean, ByVal companyId As Short, ByVal proyecto As PSProyectos, ByVal tipoCaja As PSTiposDeCaja, ByVal menuName As String)
             _exitosa = False
             Dim cajas As New ComboBox() With {.Name = "Caja", .DropDownStyle = ComboBoxStyle.DropDownList}
-            Using conn As New MySqlConnection(connectionString)
-                Dim cmd As New MySqlCommand("SELECT COD_CAJ, DES_CAJ FROM tblCajas WHERE USO_CAJ=0 AND TIP_CAJ=@tipo ORDER BY COD_CAJ", conn)
-                cmd.Parameters.AddWithValue("@tipo", CInt(tipoCaja))
-                conn.Open()
-                Using dr As MySqlDataReader = cmd.ExecuteReader()
-                    While dr.Read()
-                        cajas.Items.Add(New Pacific.ItemData(dr.GetString(1), dr.GetValue(0).ToString()))
-                    End While
-                End Using
-            End Using
+            Dim db As New Pacific.DataBase("", connectionString, "")
+            For Each caja As DataRow In db.Rows("SELECT COD_CAJ, DES_CAJ FROM tblCajas WHERE USO_CAJ=0 AND TIP_CAJ=@p0 ORDER BY COD_CAJ", CInt(tipoCaja)).Rows
+                cajas.Items.Add(New Pacific.ItemData(caja(1).ToString(), caja(0).ToString()))
+            Next
             If cajas.Items.Count = 0 Then
                 cajas.Dispose()
                 MessageBox.Show("No hay ninguna caja libre", "Caja", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -43,12 +36,7 @@ Namespace PS_FormasVB
             Using form As Form = Dialogo("Caja", cajas)
                 If form.ShowDialog() <> DialogResult.OK OrElse Not Autoriza(connectionString, form, menuName) Then Return
                 _caja = CShort(CType(cajas.SelectedItem, Pacific.ItemData).CodeItem)
-                Using conn As New MySqlConnection(connectionString)
-                    Dim cmd As New MySqlCommand("UPDATE tblCajas SET USO_CAJ=1 WHERE COD_CAJ=@caja AND USO_CAJ=0", conn)
-                    cmd.Parameters.AddWithValue("@caja", _caja)
-                    conn.Open()
-                    _exitosa = cmd.ExecuteNonQuery() = 1
-                End Using
+                _exitosa = db.Execute("UPDATE tblCajas SET USO_CAJ=1 WHERE COD_CAJ=@p0 AND USO_CAJ=0", _caja) = 1
             End Using
         End Sub
 
@@ -85,14 +73,8 @@ Namespace PS_FormasVB
         ''' <summary>True when the dialog's password is its user's and the user has menuName.</summary>
         Private Function Autoriza(ByVal connectionString As String, ByVal form As Form, ByVal menuName As String) As Boolean
             _usuario = form.Controls("Usuario").Text
-            Using conn As New MySqlConnection(connectionString)
-                Dim cmd As New MySqlCommand("SELECT U.PASS2_USU FROM tblUsuarios U JOIN tblMenusVR M ON M.COD_USUARIO=U.COD_USU WHERE U.COD_USU=@usu AND M.NOMBRE_OPCION=@menu", conn)
-                cmd.Parameters.AddWithValue("@usu", _usuario)
-                cmd.Parameters.AddWithValue("@menu", menuName)
-                conn.Open()
-                Dim stored As Object = cmd.ExecuteScalar()
-                Return stored IsNot Nothing AndAlso New PSRegistros.clsRegistros().Desencriptar(stored) = form.Controls("Password").Text
-            End Using
+            Dim stored As DataRowCollection = New Pacific.DataBase("", connectionString, "").Rows("SELECT U.PASS2_USU FROM tblUsuarios U JOIN tblMenusVR M ON M.COD_USUARIO=U.COD_USU WHERE U.COD_USU=@p0 AND M.NOMBRE_OPCION=@p1", _usuario, menuName).Rows
+            Return stored.Count > 0 AndAlso New PSRegistros.clsRegistros().Desencriptar(stored(0)(0)) = form.Controls("Password").Text
         End Function
 
         Public ReadOnly Property AutorizacionExitosa As Boolean

@@ -163,10 +163,7 @@ Public Class LiquidacionTests
         Key(f, Keys.F2)
         Assert.AreEqual({"", "0.00", "False"}, {f.Folio.Text, f.PorLIquidar.Text, f.RecibirPago.Enabled.ToString()})
         Sql("UPDATE tblLiquidaciones SET EN_RUTA=1 WHERE FOL_LIQ=@p0", Folio)
-        Using New Dialogs(New Action(Of Form)(Sub(s)
-                                                  s.Controls("Filtro").Text = Folio
-                                                  Key(s.Controls("Grid"), Keys.Enter)
-                                              End Sub))
+        Using New Dialogs(Pick(Folio))
             Key(f, Keys.F4)
         End Using
         Assert.AreEqual(Folio, f.Folio.Text)
