@@ -24,6 +24,8 @@ Public Class MainMenu
         Me.Close()
     End Sub
     Private Sub MainMenu_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' For Mono: close Entrada and the forms it owns first, or their finalizers fail after End.
+        Application.Exit()
         End
     End Sub
     Private Sub MainMenu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load

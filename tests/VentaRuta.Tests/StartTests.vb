@@ -155,9 +155,14 @@ Public Class StartTests
 
     <Test>
     Public Sub ExitYesLogsOutAndEnds()
-        Dim child As Diagnostics.Process = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("mono", """" & GetType(StartTests).Assembly.Location & """ --exit SIST") With {.UseShellExecute = False})
+        Dim child As Diagnostics.Process = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("mono", """" & GetType(StartTests).Assembly.Location & """ --exit SIST") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        Dim errors As Threading.Tasks.Task(Of String) = child.StandardError.ReadToEndAsync()
+        Dim printed As String = child.StandardOutput.ReadToEnd()
         Assert.IsTrue(child.WaitForExit(60000))
-        Assert.AreEqual(0, child.ExitCode)
+        printed &= errors.Result
+        Assert.AreEqual(0, child.ExitCode, printed)
+        StringAssert.DoesNotContain("EXCEPTION", printed)
         Assert.AreEqual(0, Sql("SELECT ESTATUS FROM tblUsuarios WHERE COD_USU='SIST'"))
         Assert.AreEqual("1", Ini("VARIOS", "EMPRESA"))
     End Sub

@@ -117,12 +117,22 @@ Public Module Ui
         Return Pacific.FunctionStatic.ReadIni(section, key, Application.StartupPath)
     End Function
 
-    ''' <summary>The job that ends the process (run in a child process): log in, Archivo > Salir, Yes.</summary>
+    ''' <summary>The job that ends the process (run in a child process): the program's own start, log in, Archivo > Salir, Yes.</summary>
     Public Function ExitJob(ByVal user As String) As Integer
-        Dim menu As MainMenu = Login(user)
-        Using New Dialogs(DialogResult.Yes)
-            Click(menu.mnuFileExi)
-        End Using
+        Dim start As New Timer With {.Interval = 200}
+        AddHandler start.Tick, Sub()
+                                   start.Stop()
+                                   Dim entrada As Entrada = Application.OpenForms.OfType(Of Entrada)().Single()
+                                   entrada.Enterprises.SelectedIndex = 0
+                                   entrada.User.Text = user
+                                   entrada.Pass.Text = "sist"
+                                   Key(entrada, Keys.Enter)
+                                   Using New Dialogs(DialogResult.Yes)
+                                       Click(VentaRuta.My.MyProject.Forms.MainMenu.mnuFileExi)
+                                   End Using
+                               End Sub
+        start.Start()
+        MainVentaRuta.main()
         Return 3
     End Function
 End Module
