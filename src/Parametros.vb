@@ -53,7 +53,7 @@ Public Class Parametros
 
         Select Case e.KeyCode
             Case Keys.F10
-                FunctionsBar_ItemClicked(Me.FunctionsBar, FunctionUpdate)
+                If Me.FunctionUpdate.Enabled Then FunctionsBar_ItemClicked(Me.FunctionsBar, FunctionUpdate)
             Case Keys.F1
                 FunctionsBar_ItemClicked(Me.FunctionsBar, FunctionHelp)
             Case Keys.Escape

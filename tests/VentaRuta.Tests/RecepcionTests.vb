@@ -179,6 +179,7 @@ Public Class RecepcionTests
     <Test>
     Public Sub ParametrosWithASettlementOpenSaysSoAndLocksF10()
         Pacific.FunctionStatic.WriteIni("VTA EN RUTA", "TIPOVEND", "1", Application.StartupPath)
+        Pacific.FunctionStatic.WriteIni("VTA EN RUTA", "CODARTIC", "1", Application.StartupPath)
         Login().Hide()
         Dim f As New Parametros()
         Using d As New Dialogs(DialogResult.OK)
@@ -186,6 +187,9 @@ Public Class RecepcionTests
             Assert.AreEqual({"Información: No se pueden realizar cambios, ya que hay liquidaciones abiertas"}, d.Shown)
         End Using
         Assert.IsFalse(f.FunctionUpdate.Enabled)
+        f.ControlParametro.Lista.Rows(2).Cells(1).Value = "2"
+        Key(f, Keys.F10)
+        Assert.AreEqual("1", Ini("VTA EN RUTA", "CODARTIC"))
         f.Close()
     End Sub
 End Class
