@@ -8,6 +8,7 @@ need=""
 command -v mono >/dev/null || need="$need mono-complete"
 command -v xvfb-run >/dev/null || need="$need xvfb"
 command -v mariadb >/dev/null || need="$need mariadb-server"
+[ -e /usr/share/fonts/truetype/liberation/LiberationSans-Bold.ttf ] || need="$need fonts-liberation"  # Arial's metrics
 if [ -n "$need" ]; then
   apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need >/dev/null
 fi

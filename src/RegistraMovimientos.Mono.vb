@@ -14,4 +14,10 @@ Partial Class RegistraMovimientos
             cells.RemoveAt(cells.IndexOf(CType(e.Element, DataGridViewCell)) + 1)
         End If
     End Sub
+
+    ' Mono draws no text whose line does not fit the label: the total's bold Arial line (Liberation Sans, setup.sh) needs 17 px.
+    Private Sub TotalFits(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        Total.Height = 17
+    End Sub
 End Class
+

@@ -9,7 +9,7 @@ Namespace Controles
 
         Friend WithEvents Folio As New TextBox With {.Location = New Point(60, 12), .Width = 100}
         Friend ReadOnly Datos As New Label With {.Location = New Point(180, 15), .AutoSize = True}
-        Friend ReadOnly Grid As New DataGridView With {.Location = New Point(10, 45), .Size = New Size(970, 455), .AllowUserToAddRows = False,
+        Friend ReadOnly Grid As New DataGridView With {.Location = New Point(10, 45), .Size = New Size(855, 455), .AllowUserToAddRows = False,
                                                        .AllowUserToDeleteRows = False, .RowHeadersVisible = False}
         Private startupPath, companiesDB As String
         Private companyId As Short

@@ -53,6 +53,7 @@ Namespace Pacific
                 AddHandler grid.KeyDown, keys
                 AddHandler grid.DoubleClick, Sub() pick()
                 filtro.Text = InitialFilter
+                form.ActiveControl = filtro
                 form.ShowDialog()
             End Using
         End Sub
