@@ -20,4 +20,3 @@ Partial Class RegistraMovimientos
         Total.Height = 17
     End Sub
 End Class
-
