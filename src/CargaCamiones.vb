@@ -89,7 +89,6 @@ Public Class CargaCamiones
 
             Case Keys.F10
                 Call FunctionsBar_ItemClicked(FunctionsBar, funcionGuardar)
-                Call FunctionsBar_ItemClicked(FunctionsBar, funcionNuevo)
 
             Case Keys.F1
                 Call FunctionsBar_ItemClicked(FunctionsBar, funcionAyuda)

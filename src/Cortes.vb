@@ -103,9 +103,10 @@ Public Class Cortes
                 ' checked again.
                 If FunctionUpdate.Enabled Then
                     If Cajas.Codigo.Length = 0 Then Exit Sub
-                    ' Disabled so a second closing can't start before this one ends. It is only
-                    ' re-enabled at the end of this branch.
+                    ' Disabled so a second closing can't start before this one ends. It is
+                    ' re-enabled when this branch ends, also on an error.
                     Me.Enabled = False
+                    Try
 
                     'clsFrmArqueo
                     Dim RutaManual As Object
@@ -161,7 +162,9 @@ Public Class Cortes
                         End If
                         objCorte = Nothing
                     End If
-                    Me.Enabled = True
+                    Finally
+                        Me.Enabled = True
+                    End Try
                 End If
             Case "FunctionHelp"
                 VerAyuda()
@@ -451,6 +454,7 @@ ErrorInsertar:
         End If
         dr.Close()
         dr = Nothing
+        cn.Close()
 
         If Siguiente.Length = 4 Then
             FolioDelCorte = ""

@@ -23,6 +23,7 @@ Public Class EnterpriseLogin
       ListEnterprises.Items(ListEnterprises.Items.Count - 1).SubItems.Add(DbDtReader("NOM_EMP"))
     Loop
     DbDtReader.Close()
+    DbConn.Close()
 
     For Key = 0 To ListEnterprises.Items.Count - 1
       ' This selects the row of the current company. Only the first match is selected.
@@ -71,11 +72,13 @@ Public Class EnterpriseLogin
         DbConn.Close()
         MessageBox.Show("Usuario no pertenece a esta empresa", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
         RefreshActiveEnterprise(codEmp)
+        Call New Pacific.DataBase(Application.StartupPath, Company.Id, PathDelfin).Execute("UPDATE tblUsuarios SET ESTATUS=2 WHERE COD_USU=@p0", CodUser)
         Exit Sub
       End If
 
       Db.ExecuteCommand("UPDATE tblUsuarios SET ESTATUS=0 WHERE COD_USU='" & Replace(CodUser, "'", "''") & "';")
       DbDtReader.Close()
+      DbConn.Close()
       iNumOpcion = 0
       SisLogin.ShowDialog()
       If bUsuariOk Then
@@ -95,8 +98,10 @@ Public Class EnterpriseLogin
         Me.Close()
 
       Else
-        ' The login was cancelled or failed, so the previous company becomes active again.
+        ' The login was cancelled or failed, so the previous company becomes active again, with
+        ' the user logged in there again.
         RefreshActiveEnterprise(codEmp)
+        Call New Pacific.DataBase(Application.StartupPath, Company.Id, PathDelfin).Execute("UPDATE tblUsuarios SET ESTATUS=2 WHERE COD_USU=@p0", CodUser)
       End If
     End If
   End Sub

@@ -122,6 +122,8 @@ Public Class Entrada
                 Pass.Text = ""
                 Pass.Focus()
             End If
+            dataReader.Close()
+            dbConn.Close()
         Else ' No existe el usuario en tblUsuarios
             ' On an unknown user, only the user code is cleared.
             System.Windows.Forms.MessageBox.Show(ReadIni("MENSAJE", "GRL02", Application.StartupPath), ReadIni("MENSAJE", "MSG07", Application.StartupPath), MessageBoxButtons.OK, MessageBoxIcon.Asterisk)

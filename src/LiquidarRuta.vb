@@ -19,8 +19,8 @@ Public Class LiquidarRuta
     End Sub
 
     Private Sub LiquidarRuta_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        Me.CreateGraphics.DrawLine(Pens.Blue, Me.label3.Left, 100, Me.ListVehiculos.Left + Me.ListVehiculos.Width, 100)
-        Me.CreateGraphics.DrawLine(Pens.Blue, Me.Label15.Left, Me.Label15.Top + 25, Me.ListVehiculos.Left + Me.ListVehiculos.Width, Me.Label15.Top + 25)
+        e.Graphics.DrawLine(Pens.Blue, Me.label3.Left, 100, Me.ListVehiculos.Left + Me.ListVehiculos.Width, 100)
+        e.Graphics.DrawLine(Pens.Blue, Me.Label15.Left, Me.Label15.Top + 25, Me.ListVehiculos.Left + Me.ListVehiculos.Width, Me.Label15.Top + 25)
     End Sub
 
     ''' <summary>
@@ -243,6 +243,7 @@ Public Class LiquidarRuta
 
            
         Next r
+        cn.Close()
     End Sub
 
     ''' <summary>
@@ -288,7 +289,7 @@ Public Class LiquidarRuta
     ''' </summary>
     Public Function CerrarLiquidacion() As Boolean
 
-        If (Me.FunctionUpdate.Enabled = True And MessageBox.Show("Deseas cerrar la liquidación", "Información", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes) Then
+        If (Me.FunctionUpdate.Enabled = True AndAlso MessageBox.Show("Deseas cerrar la liquidación", "Información", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes) Then
             Dim obj As PagoLiquidacion
             obj = Nothing
             obj = PagoLiquidacion.Instance

@@ -86,11 +86,14 @@ Module MainVentaRuta
                             MenuItem.DropDownItems(i).Enabled = False
                             MenuItem.DropDownItems(i).Visible = False
                         End If
+                        rstRegistros2.Close()
                     Next
                 Else
                     MenuItem.Enabled = False
                     MenuItem.Visible = False
                 End If
+                rstRegistros.Close()
+                cnConexion.Close()
             Else
                 MenuItem.Enabled = True
                 MenuItem.Visible = True
@@ -107,6 +110,8 @@ Module MainVentaRuta
         Dim i As Short = Company.Id
         Dim CompDBConnection As String
         Dim db As DataBase
+        ' Set while the previous company is reloaded after a failed connection, so it is reloaded once.
+        Static reloading As Boolean
         cnConexion2 = Nothing
         cnConexion = Nothing
         ' Company settings come from Delfin.mdb in the startup folder through Jet.
@@ -136,7 +141,11 @@ Module MainVentaRuta
                 End If
             Catch
                 MessageBox.Show("Error de conexión")
-                RefreshActiveEnterprise(i)
+                If Not reloading Then
+                    reloading = True
+                    RefreshActiveEnterprise(i)
+                    reloading = False
+                End If
             End Try
         End If
         rstRegistros.Close()

@@ -17,6 +17,8 @@ Public Class Menus
             ' GetString throws if NOM_USU or COD_USU is NULL.
             Usuarios.Items.Add(New ItemData(dr.GetString(1), dr.GetString(0)))
         End While
+        dr.Close()
+        conn.Close()
 
         If Usuarios.Items.Count > 0 Then
             ' Selecting index 0 raises SelectedIndexChanged, which loads that user's tree. With no
@@ -187,9 +189,9 @@ Public Class Menus
                 db = New DataBase(Application.StartupPath, MainVentaRuta.Company.ConnectionString, MainVentaRuta.Company.CompaniesDBConnection)
                 conn = db.CreateDBConnectionDelfin(Application.StartupPath, MainVentaRuta.Company.CompaniesDBConnection)
 
-                ' No NUM_EMPRESA filter is applied, so the user's rows in every company are
-                ' removed. The reload then shows an empty tree for the current company.
-                Call db.ExecuteCommand("DELETE FROM tblMenusVR WHERE COD_USU='" & Replace(itemData.CodeItem, "'", "''") & "';", conn)
+                ' Only the user's rows in the current company are removed. The reload then shows an
+                ' empty tree for it.
+                Call db.ExecuteCommand("DELETE FROM tblMenusVR WHERE COD_USU='" & Replace(itemData.CodeItem, "'", "''") & "' AND NUM_EMPRESA=" & MainVentaRuta.Company.Id & ";", conn)
                 Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.AppStarting
                 Call LeeMenu()
                 Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default

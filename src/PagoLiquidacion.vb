@@ -23,8 +23,9 @@ Public Class PagoLiquidacion
     End Sub
 
     Protected Overrides Sub OnClosing(ByVal e As CancelEventArgs)
-        ' Cancelling the close keeps the shared instance alive; a closed form would be disposed
-        ' and Instance would then hand out an unusable window.
+        ' Cancelling the user's close keeps the shared instance alive; a closed form would be
+        ' disposed and Instance would then hand out an unusable window. An exit or a shutdown
+        ' is let through in FormClosing.
         e.Cancel = True
         Me.Visible = False
     End Sub
@@ -34,7 +35,7 @@ Public Class PagoLiquidacion
     End Sub
 
     Private Sub PagoLiquidacion_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-
+        If e.CloseReason = CloseReason.ApplicationExitCall OrElse e.CloseReason = CloseReason.WindowsShutDown OrElse e.CloseReason = CloseReason.TaskManagerClosing Then e.Cancel = False
     End Sub
 
     Private Sub Regresar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Regresar.Click
@@ -47,8 +48,8 @@ Public Class PagoLiquidacion
     End Sub
 
     Private Sub PagoLiquidacion_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        ' Fires only because KeyPreview is on; Close is cancelled in OnClosing, so this just
-        ' hides.
+        ' Fires only because KeyPreview is on; the user's Close is cancelled in OnClosing, so
+        ' this just hides.
         If e.KeyCode = Keys.Escape Then Me.Close()
     End Sub
 

@@ -588,6 +588,7 @@ Public Class RegistraMovimientos
                     'si la unidad no admite fracciones
                     If rowUnd.GetString(0) = Convert.ToString(1) Then
                         rowUnd.Close()
+                        mdbConnection.Close()
                         MessageBox.Show("El Artículo no admite fracciones", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Return respuesta
                     End If
@@ -636,6 +637,7 @@ Public Class RegistraMovimientos
             If Me.DataGrid.CurrentCell.RowIndex <> Me.DataGrid.Rows.Count - 1 Then
                 Me.DeleteRows()
             End If
+            mdbConnection.Close()
         End If
         Return respuesta
     End Function
@@ -701,6 +703,7 @@ Public Class RegistraMovimientos
                     'si la unidad no admite fracciones
                     If rowUnd.GetString(0) = Convert.ToString(1) Then
                         rowUnd.Close()
+                        mdbConnection.Close()
                         MessageBox.Show("El Artículo no admite fracciones", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Return respuesta
                     End If
@@ -728,6 +731,7 @@ Public Class RegistraMovimientos
             mdbConnection.Close()
             respuesta = True
         End If
+        mdbConnection.Close()
         Return respuesta
     End Function
 
@@ -954,6 +958,7 @@ Public Class RegistraMovimientos
                Me.ArrayDescripcionArticulos.Add(mdbDataReader.Item("DES1_ART"))
             End If
             mdbDataReader.Close()
+            mdbConnection.Close()
          Else
             Me.ArrayDescripcionArticulos.Add(Venta.Detalles.Item(i).Descripcion1Articulo)
          End If
@@ -994,6 +999,7 @@ Public Class RegistraMovimientos
 
    Private Sub ViewPedido()
       Dim mdbConnection As Common.DbConnection = Nothing
+      Me.ArrayDescripcionArticulos = New ArrayList
       Dim i, cont As Short
       Dim item As Object
       Dim Pedido As Pacific.Pedido = Nothing
@@ -1026,6 +1032,7 @@ Public Class RegistraMovimientos
                Me.ArrayDescripcionArticulos.Add(mdbDataReader.Item("DES1_ART"))
             End If
             mdbDataReader.Close()
+            mdbConnection.Close()
          Else
             Me.ArrayDescripcionArticulos.Add(Pedido.Detalles.Item(i).Descripcion1Articulo)
          End If
@@ -1039,6 +1046,7 @@ Public Class RegistraMovimientos
 
    Private Sub ViewDevolucion()
       Dim mdbConnection As Common.DbConnection = Nothing
+      Me.ArrayDescripcionArticulos = New ArrayList
       Dim i, cont As Short
       Dim item As Object
       Dim Devolucion As Pacific.Devolucion = Nothing
@@ -1071,6 +1079,7 @@ Public Class RegistraMovimientos
                Me.ArrayDescripcionArticulos.Add(mdbDataReader.Item("DES1_ART"))
             End If
             mdbDataReader.Close()
+            mdbConnection.Close()
          Else
             Me.ArrayDescripcionArticulos.Add(Devolucion.Detalles.Item(i).Descripcion1Articulo)
          End If
@@ -1084,6 +1093,7 @@ Public Class RegistraMovimientos
 
    Private Sub ViewIntercambio()
       Dim mdbConnection As Common.DbConnection = Nothing
+      Me.ArrayDescripcionArticulos = New ArrayList
       Dim i, cont As Short
       Dim item As Object
       Dim Intercambio As Pacific.Intercambio = Nothing
@@ -1116,6 +1126,7 @@ Public Class RegistraMovimientos
                Me.ArrayDescripcionArticulos.Add(mdbDataReader.Item("DES1_ART"))
             End If
             mdbDataReader.Close()
+            mdbConnection.Close()
          Else
             Me.ArrayDescripcionArticulos.Add(Intercambio.Detalles.Item(i).Descripcion1Articulo)
          End If
@@ -1753,7 +1764,10 @@ Public Class RegistraMovimientos
          Me.DataGrid.Item(Me.Fecha.Name, Me.DataGrid.Rows.Count - 1).Value = Convert.ToDateTime(mdbDataReader("FEC_DOC")).Date.ToShortDateString
          Me.DataGrid.Item(Me.Saldo.Name, Me.DataGrid.Rows.Count - 1).Value = Convert.ToDecimal(mdbDataReader("SAL_DOC")).ToString("#,##0.00")
          Me.DataGrid.Item(Me.Abono.Name, Me.DataGrid.Rows.Count - 1).Value = "0.00"
+         rdr.Close()
       End While
+      mdbDataReader.Close()
+      mdbConnection.Close()
    End Sub
 
    ''' <summary>

@@ -136,6 +136,8 @@ Public Class ReporteVisitas
             ' A new code is inserted without asking.
             oDatBase.ExecuteCommand("INSERT INTO tblRepVisitas (COD_REP,DES_REP) VALUES ('" & SqlText(Code.Text) & "','" & SqlText(Description.Text) & "');")
         End If
+        ReadTipo.Close()
+        oConnection.Close()
         Iniciar()
     End Sub
     Private Sub Delete()
@@ -153,6 +155,8 @@ Public Class ReporteVisitas
             ReadTipo.Close()
             oConnection.Close()
         End If
+        ReadTipo.Close()
+        oConnection.Close()
         ' Runs whether or not the row was found or deleted.
         Iniciar()
     End Sub

@@ -24,12 +24,13 @@ Public Class RuleBusinessEntrada
             If DataItem.CodeItem = CompanyDefault Then
                 ReadEnterprise = oDatBase.ExecuteReader("SELECT CONEXION FROM tblEmpresas WHERE NUM_EMP=" & DataItem.CodeItem & ";", oConnection)
                 ' Without a CONEXION row the connection string keeps its previous value.
-                If Not ReadEnterprise.HasRows Then Exit Sub
+                If Not ReadEnterprise.HasRows Then oConnection.Close() : Exit Sub
                 ReadEnterprise.Read()
                 MainVentaRuta.ConnectionString = ReadEnterprise("CONEXION").ToString
                 Exit For
             End If
         Next Index
+        oConnection.Close()
     End Sub
 #End Region
 End Class

@@ -250,6 +250,8 @@ Public Class Rutas
             "'4" & SqlTexto(Prefijo.Text) & SqlTexto(Devoluciones.Text) & "', '5" & SqlTexto(Prefijo.Text) & SqlTexto(Intercambios.Text) & "', '3" & SqlTexto(Prefijo.Text) & SqlTexto(Pagos.Text) & "','" & SqlTexto(Prefijo.Text) & "');")
 
         End If
+        dbCmd.Close()
+        Cnn.Close()
         ' Runs whether the route was inserted, updated or left unchanged.
         Iniciar()
 
@@ -289,6 +291,8 @@ Public Class Rutas
             Cnn.Close()
 
         End If
+        dbCmd.Close()
+        Cnn.Close()
 
         ' Runs after a delete, a declined confirmation or a code that does not exist.
         Iniciar()

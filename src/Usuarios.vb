@@ -57,7 +57,7 @@ Public Class Usuarios
             Case Keys.F2 : FunctionsBar_ItemClicked(FunctionsBar, NewB)
             Case Keys.F3 : FunctionsBar_ItemClicked(FunctionsBar, DeleteB)
             Case Keys.F6 : FunctionsBar_ItemClicked(FunctionsBar, SearchB)
-            Case Keys.F10 : FunctionsBar_ItemClicked(FunctionsBar, UpdateB) : If FunctionUpdate.Enabled = True Then FunctionsBar_ItemClicked(FunctionsBar, NewB)
+            Case Keys.F10 : FunctionsBar_ItemClicked(FunctionsBar, UpdateB)
             Case Keys.F1 : FunctionsBar_ItemClicked(FunctionsBar, HelpB)
             Case Keys.Escape : FunctionsBar_ItemClicked(FunctionsBar, EscapeB)
         End Select

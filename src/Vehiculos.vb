@@ -134,6 +134,7 @@ Public Class Vehiculos
             ' or empty strings.
             mDB.ExecuteCommand("INSERT INTO tblCamiones (NUM_CAM,DES_CAM,PLA_CAM,NUM_ECO,RES_CAM,CAR_MAX,MODELO,TIPO_PERMSCT,PERMISO_SCT,CONFIG_SAT,RFC_PROP,NOM_PROP,RESIDENCIA,CALLE,NUM_EXT,NUM_INT,CP,COLONIA,LOCALIDAD,MUNICIPIO,ESTADO,ASEGURADORA,POLIZA) VALUES ('" & Replace(Me.Code.Text, "'", "''") & "','" & Replace(Me.Description.Text, "'", "''") & "','" & Replace(Me.Placas.Text, "'", "''") & "','" & Replace(Me.Numero.Text, "'", "''") & "','" & Replace(Me.Responsable.Text, "'", "''") & "'," & Convert.ToDecimal(Me.CargaMaxima.CtlText) & ",0,'','','','','','','','','','','','','','','','');")
         End If
+        mConnection.Close()
         Iniciar()
         Cursor.Current = Cursors.Default
     End Sub

@@ -275,6 +275,10 @@ Public Class Vendedores
         Me.Telefono.Text = ""
         Me.Comision.CtlText = 0
         Me.Estatus.SelectedIndex = 0
+        Me.Vehiculos.Codigo = ""
+        Me.Vehiculos.Descripcion = ""
+        Me.Rutas.Codigo = ""
+        Me.Rutas.Descripcion = ""
         Me.Tipos.Rellena()
         Me.Code.Focus()
     End Sub

@@ -170,13 +170,17 @@ Public Class CargaTests
         Dim f As New CargaCamiones()
         f.Show()
         Dim c As ControlCargaCamion = f.ControlCargaCamion
-        Using d As New Dialogs(DialogResult.OK, Pick("0000000004"), DialogResult.OK, Pick("0000000003"), Pick("MAY"))
+        Using d As New Dialogs(DialogResult.OK, Pick("0000000004"), DialogResult.OK, Pick("0000000003"), Pick("MAY"), DialogResult.OK)
             Key(f, Keys.F10)
             Key(f, Keys.F4)
             Key(f, Keys.F4)
             Key(f, Keys.F6)
+            c.ListVehiculos.SelectedIndex = -1
+            Key(f, Keys.F10)
+            Assert.AreEqual("0000000003", c.Folio.Text, "a refused F10 keeps the settlement on screen")
+            c.ListVehiculos.SelectedIndex = 0
             Assert.AreEqual({"Información: Busca (F4) la liquidación registrada que sale a ruta.", "Liquidaciones: ", "Información: La liquidación 0000000004 ya salió a ruta.",
-                             "Liquidaciones: ", "Clientes: "}, d.Shown.ToArray())
+                             "Liquidaciones: ", "Clientes: ", "Información: Falta el vehículo."}, d.Shown.ToArray())
         End Using
         Assert.AreEqual({"MAY", "MAYORISTA", "10.4400", "20.88", "32.88"}, {c.Cliente.Text, c.NombreCliente.Text, Cells(c, "Precio")(0), Cells(c, "Importe")(0), c.Total.Text})
         Assert.AreEqual({"C1"}, Codes(c.ListVehiculos))

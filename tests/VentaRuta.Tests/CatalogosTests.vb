@@ -15,7 +15,7 @@ Public Class CatalogosTests
 
     ''' <summary>The catalogue cycle shared by the three forms, on code with description column des: F10 inserts (fill sets
     ''' the other fields), leaving the code loads the row (loaded checks the other fields), F10 asks MSG01 (No keeps the
-    ''' row, Yes updates it), F2 clears, F6 searches and loads, F3 deletes after MSG02, an empty code makes F10/F3 do nothing.</summary>
+    ''' row, Yes updates it), F2 clears, F6 searches and loads, F3 deletes after MSG02, an empty code makes F10/F3 do nothing; no connection is left open.</summary>
     Private Shared Sub Cycle(Of T As Form)(ByVal item As Func(Of MainMenu, ToolStripItem), ByVal table As String, ByVal key As String,
                                            ByVal des As String, ByVal code As String, ByVal fill As Action(Of T), ByVal loaded As Action(Of T))
         Sql("DELETE FROM " & table & " WHERE " & key & "=@p0", code)
@@ -29,6 +29,7 @@ Public Class CatalogosTests
                 description.Text = "UNO"
                 fill(f)
                 Ui.Key(f, Keys.F10)
+                Dim open As Long = Sessions()
                 Assert.AreEqual("UNO", stored())
                 Assert.AreEqual("", Box(f, "Code").Text & description.Text)
                 TypeCode(f, code)
@@ -52,6 +53,7 @@ Public Class CatalogosTests
                 Ui.Key(f, Keys.F10)
                 Ui.Key(f, Keys.F3)
                 Assert.AreEqual(0, Sql("SELECT COUNT(*) FROM " & table & " WHERE " & des & "='VACIO'"))
+                Assert.AreEqual(open, Sessions(), "the saves and the delete leave no connection open")
             End Sub,
             DialogResult.No, DialogResult.Yes, Pick(code), DialogResult.Yes)
         menu.Hide()

@@ -100,6 +100,9 @@ Public Class CortesTests
                 Key(f, Keys.F10)
                 f.Fecha.Value = Date.Today.AddDays(-1)
                 Assert.AreEqual("F" & Date.Today.AddDays(-1).ToString("yyMMdd") & "001", f.Folio.Text)
+                Dim open As Long = Sessions()
+                f.Fecha.Value = Date.Today
+                Assert.AreEqual(open, Sessions(), "a folio recomputed leaves no connection open")
             End Sub, DialogResult.OK, DialogResult.OK, DialogResult.OK)
         Assert.AreEqual({"Venta en Ruta: Corte Generado" & vbCrLf & "Total del Corte: 80.00" & vbCrLf & "Siguiente Turno: 4",
                          "Venta en Ruta: Corte Generado" & vbCrLf & "Total del Corte: 100.00" & vbCrLf & "Siguiente Turno: 1",

@@ -206,9 +206,14 @@ Public Class MovimientosTests
         Assert.AreEqual("4MV0000001", g.ListView.Items.Cast(Of ListViewItem).Single().Text)
         g.Registro.SelectedIndex = 2
         Assert.AreEqual("2MV0000001", g.ListView.Items.Cast(Of ListViewItem).Single().Text)
+        Customer(g, "MC1")
+        Row(g, "1", "MA1")
         g.ListView.Items(0).Selected = True
         Application.DoEvents()
         Assert.AreEqual("3.00|MA2|PZA|5.0000", Cells(g, 0, "Cantidad", "Articulo", "Unidad", "Precio"))
+        g.DataGrid.CurrentCell = g.DataGrid("Articulo", 0)
+        Raise(g.DataGrid, "OnClick", EventArgs.Empty)
+        Assert.AreEqual("ARTICULO DOS", g.DescripcionArticulo.Text, "the order's row shows its own article, not the one typed before")
         g.Close()
     End Sub
 

@@ -32,7 +32,10 @@ Public Class StartTests
     <Test>
     Public Sub LoginOpensMainMenuWithStatusBarAndRecordsIt()
         Pacific.FunctionStatic.WriteIni("VARIOS", "EMPRESA", 7, Application.StartupPath)
+        Login().Hide()
+        Dim open As Long = Sessions()
         Dim menu As MainMenu = Login()
+        Assert.AreEqual(open, Sessions(), "a login leaves no connection open")
         Assert.IsTrue(menu.Visible)
         Dim status As ToolStripItemCollection = menu.StatusMainMenu.Items
         Assert.AreEqual("EMPRESA UNO", status("StatusEnterpriseName").Text)
@@ -51,6 +54,10 @@ Public Class StartTests
         Using d As New Dialogs()
             entrada.User.Text = "SIST" : entrada.Pass.Text = "mala"
             Key(entrada, Keys.Enter)
+            Dim open As Long = Sessions()
+            entrada.Pass.Text = "mala"
+            Key(entrada, Keys.Enter)
+            Assert.AreEqual(open, Sessions(), "a refused password leaves no connection open")
             Assert.AreEqual(New String() {"SIST", ""}, {entrada.User.Text, entrada.Pass.Text})
             entrada.User.Text = "NADIE" : entrada.Pass.Text = "sist"
             Key(entrada, Keys.Enter)
@@ -58,11 +65,29 @@ Public Class StartTests
             entrada.User.Text = "BAJA" : entrada.Pass.Text = "clave"
             Key(entrada, Keys.Enter)
             Assert.AreEqual(New String() {"", ""}, {entrada.User.Text, entrada.Pass.Text})
-            Assert.AreEqual(New String() {"Venta en Ruta: " & Ini("MENSAJE", "GRL01"), "Venta en Ruta: " & Ini("MENSAJE", "GRL02"),
+            Assert.AreEqual(New String() {"Venta en Ruta: " & Ini("MENSAJE", "GRL01"), "Venta en Ruta: " & Ini("MENSAJE", "GRL01"), "Venta en Ruta: " & Ini("MENSAJE", "GRL02"),
                                           "Venta en Ruta: " & Ini("MENSAJE", "MSG97")}, d.Shown.ToArray())
         End Using
         Assert.AreEqual(9, Sql("SELECT ESTATUS FROM tblUsuarios WHERE COD_USU='BAJA'"))
         entrada.Close()
+    End Sub
+
+    <Test>
+    Public Sub AFailingCompanyFallsBackOnceToTheCompanyBeforeIt()
+        Dim good As String = Db().ConnectionString
+        DelfinSql("INSERT INTO tblEmpresas VALUES (2,'DOS','DOS',4,@p0,NULL),(3,'TRES','TRES',4,@p0,NULL)", "Server=127.0.0.1;Port=1;User ID=ventaruta;Password=ventaruta;")
+        Company = New ActiveCompany()
+        ' A fourth message would mean companies 2 and 3 are tried in turn without end, so it mends them.
+        Using d As New Dialogs(DialogResult.OK, DialogResult.OK, DialogResult.OK,
+                               New Action(Of Form)(Sub(f)
+                                                       DelfinSql("UPDATE tblEmpresas SET CONEXION=@p0 WHERE NUM_EMP>1", good)
+                                                       f.DialogResult = DialogResult.OK
+                                                   End Sub))
+            RefreshActiveEnterprise(2)
+            Assert.AreEqual(2, Company.Id)
+            RefreshActiveEnterprise(3)
+            Assert.AreEqual(3, d.Shown.Count, String.Join("|", d.Shown))
+        End Using
     End Sub
 
     <Test>

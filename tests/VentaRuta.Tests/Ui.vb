@@ -113,6 +113,11 @@ Public Module Ui
         End Using
     End Function
 
+    ''' <summary>The sessions the program's database user holds on the server: each connection left open keeps one.</summary>
+    Public Function Sessions() As Long
+        Return CLng(Sql("SELECT COUNT(*) FROM information_schema.PROCESSLIST WHERE USER=SUBSTRING_INDEX(USER(),'@',1)"))
+    End Function
+
     Public Function Ini(ByVal section As String, ByVal key As String) As String
         Return Pacific.FunctionStatic.ReadIni(section, key, Application.StartupPath)
     End Function

@@ -12,7 +12,7 @@ Public Class VendedoresTests
 
     <Test>
     Public Sub SellerIsInsertedLoadedUpdatedAndSearched()
-        Sql("DELETE FROM tblVendedores WHERE COD_VEN='V1'")
+        Sql("DELETE FROM tblVendedores WHERE COD_VEN IN ('V1','V9')")
         Sql("DELETE FROM tblCamiones WHERE NUM_CAM IN ('C1','C2')")
         Sql("INSERT INTO tblCamiones (NUM_CAM,DES_CAM) VALUES ('C1','CAMION UNO'),('C2','CAMION DOS')")
         Sql("DELETE FROM tblRutas WHERE COD_RUTA='R1'")
@@ -36,6 +36,10 @@ Public Class VendedoresTests
                 Assert.AreEqual("JUAN PEREZ|C2", Sql("SELECT CONCAT(NOM_VEN,'|',NUM_CAM) FROM tblVendedores WHERE COD_VEN='V1'"))
                 Key(f, Keys.F6)
                 Assert.AreEqual({"V1", "JUAN PEREZ", "C2"}, {f.Code.Text, f.Nombre.Text, f.Vehiculos.Codigo})
+                Key(f, Keys.F2)
+                f.Code.Text = "V9" : f.Nombre.Text = "ANA"
+                Key(f, Keys.F10)
+                Assert.AreEqual("|", Sql("SELECT CONCAT_WS('|',NUM_CAM,COD_RUTA) FROM tblVendedores WHERE COD_VEN='V9'"), "F2 clears the vehicle and the route")
             End Sub, DialogResult.Yes, Pick("JUAN PEREZ"))
         Assert.AreEqual({"Información: " & Msg("MSG01"), "Vendedores: "}, shown)
         menu.Hide()
@@ -168,6 +172,7 @@ Public Class VendedoresTests
         Dim shown As String() = Drive(Of Usuarios)(menu.mnuSisUsuarios,
             Sub(f)
                 fill(f, "", "dos")
+                Assert.AreEqual("U1 ANA", f.Code.Text & " " & f.Nombre.Text, "a refused F10 keeps what was typed")
                 fill(f, "uno", "")
                 Assert.AreEqual(0, Sql("SELECT COUNT(*) FROM tblUsuarios WHERE COD_USU='U1'"))
                 fill(f, "uno", "dos")
@@ -323,7 +328,7 @@ Public Class VendedoresTests
     End Sub
 
     <Test>
-    Public Sub MenusDeleteDropsTheUsersRowsButNotSists()
+    Public Sub MenusDeleteDropsTheUsersRowsInTheCompanyButNotSists()
         Profile(81)
         MenuUser("MNU")
         Dim sist As Object = DelfinSql("SELECT COUNT(*) FROM tblMenusVR WHERE COD_USU='SIST'")
@@ -341,7 +346,7 @@ Public Class VendedoresTests
             End Sub, DialogResult.No, DialogResult.Yes, DialogResult.Yes, DialogResult.OK)
         Dim question As String = "Información: ¿Deseas borrar el menú al usuario?"
         Assert.AreEqual({question, question, question, "Información: Menú no se puede borrar"}, shown)
-        Assert.AreEqual(0, DelfinSql("SELECT COUNT(*) FROM tblMenusVR WHERE COD_USU='MNU'"))
+        Assert.AreEqual("2", DelfinSql("SELECT GROUP_CONCAT(NUM_EMPRESA) FROM tblMenusVR WHERE COD_USU='MNU'"), "company 2's row stays")
         Assert.AreEqual(0, nodes)
         Assert.AreEqual(sist, DelfinSql("SELECT COUNT(*) FROM tblMenusVR WHERE COD_USU='SIST'"))
         menu.Hide()
