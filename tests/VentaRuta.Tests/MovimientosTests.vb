@@ -171,6 +171,12 @@ Public Class MovimientosTests
         Assert.AreEqual("MV", Archivo().Data.Tables("Visitas").Rows(0)("IdSeller"))
         Assert.AreEqual("3MV0000002", Sql("SELECT FOL_PAG FROM tblRutas WHERE COD_RUTA='MR'"))
         f.Close()
+        Dim g As RegistraMovimientos = Open(1)
+        g.ListView.Items(0).Selected = True
+        Application.DoEvents()
+        Assert.AreEqual({"FACTURA|MD1|MF1", "NOTA A CREDITO|MD2|MF2"},
+                        Enumerable.Range(0, 2).Select(Function(r) Cells(g, r, "Concepto", "FolioDocumento", "FolioFactura")).ToArray(), "the saved payment shows its documents' invoices")
+        g.Close()
     End Sub
 
     <Test>
