@@ -77,7 +77,7 @@ Public Class StartTests
         Dim good As String = Db().ConnectionString
         DelfinSql("INSERT INTO tblEmpresas VALUES (2,'DOS','DOS',4,@p0,NULL),(3,'TRES','TRES',4,@p0,NULL)", "Server=127.0.0.1;Port=1;User ID=ventaruta;Password=ventaruta;")
         Company = New ActiveCompany()
-        ' A fourth message would mean companies 2 and 3 are tried in turn without end, so it mends them.
+        ' A fourth message would mean companies 2 and 3 are tried in turn without end; its answer repairs both, so the run ends.
         Using d As New Dialogs(DialogResult.OK, DialogResult.OK, DialogResult.OK,
                                New Action(Of Form)(Sub(f)
                                                        DelfinSql("UPDATE tblEmpresas SET CONEXION=@p0 WHERE NUM_EMP>1", good)
