@@ -1,4 +1,4 @@
-''' <summary>Issue: help (F1, Ayuda, ?) and the calculator button. Recording xdg-open and calc.exe stand first on PATH.</summary>
+''' <summary>Help (F1, Ayuda, ?) and the calculator button. Recording xdg-open and calc.exe stand first on PATH.</summary>
 Public Class AyudaTests
     Private ReadOnly dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "vr_ayuda_" & Guid.NewGuid().ToString("N"))
     Private path As String

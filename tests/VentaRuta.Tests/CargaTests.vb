@@ -1,7 +1,7 @@
 Imports System.IO
 Imports VentaRuta.Controles
 
-''' <summary>Issue 5: Registro de carga and Carga de camión, a settlement is created and goes on route.</summary>
+''' <summary>Registro de carga and Carga de camión, a settlement is created and goes on route.</summary>
 Public Class CargaTests
     Private ReadOnly pathXml As String = Path.Combine(Application.StartupPath, "RutasCarga", "liq")
 

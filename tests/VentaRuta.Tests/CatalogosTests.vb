@@ -1,4 +1,4 @@
-''' <summary>Issue: the catalogues Vehículos, Rutas and Reporte de visitas.</summary>
+''' <summary>The catalogues Vehículos, Rutas and Reporte de visitas.</summary>
 Public Class CatalogosTests
 
     Private Shared Function Box(ByVal f As Form, ByVal name As String) As TextBox

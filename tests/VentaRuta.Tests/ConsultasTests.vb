@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Pacific
 
-''' <summary>Issue 10: Liquidaciones > Consultas, the five settlement reports (F10 previews the chosen one).</summary>
+''' <summary>Liquidaciones > Consultas, the five settlement reports (F10 previews the chosen one).</summary>
 Public Class ConsultasTests
     Private ReadOnly pathXml As String = Path.Combine(Application.StartupPath, "RutasConsultas")
     Private Shared ReadOnly Dia1 As New Date(2026, 3, 2), Dia2 As New Date(2026, 3, 3), Fuera As New Date(2026, 3, 9)

@@ -1,4 +1,4 @@
-''' <summary>Issue: Corte de caja and Arqueo de caja (Cortes, clsAuxiliarDeCaja, the count dialog and its ticket).</summary>
+''' <summary>Corte de caja and Arqueo de caja (Cortes, clsAuxiliarDeCaja, the count dialog and its ticket).</summary>
 Public Class CortesTests
     Private Shared ReadOnly Hoy As String = Date.Today.ToString("yyMMdd")
 

@@ -1,4 +1,4 @@
-''' <summary>Issue: Liquidación, settling a received route.</summary>
+''' <summary>Liquidación, settling a received route.</summary>
 Public Class LiquidacionTests
     Private Const Folio As String = "LQ00000001"
     Private Const Caja As Short = 80

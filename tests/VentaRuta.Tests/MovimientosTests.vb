@@ -1,4 +1,4 @@
-''' <summary>Issue: Registro de movimientos en ruta (sales, payments, orders, returns and exchanges of a route).</summary>
+''' <summary>Registro de movimientos en ruta (sales, payments, orders, returns and exchanges of a route).</summary>
 Public Class MovimientosTests
     Private Const Liq As String = "MOV0000001"
 

@@ -1,4 +1,4 @@
-''' <summary>Issue: Recepción de ruta and Parámetros.</summary>
+''' <summary>Recepción de ruta and Parámetros.</summary>
 Public Class RecepcionTests
     Private Const Folio As String = "RR00000001"
     Private Shared ReadOnly Carpeta As String = IO.Path.Combine(Application.StartupPath, "RutasRR")

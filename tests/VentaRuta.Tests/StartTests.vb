@@ -1,4 +1,4 @@
-''' <summary>Issue: the program's start, login, menu rights, change of company and exit.</summary>
+''' <summary>The program's start, login, menu rights, change of company and exit.</summary>
 Public Class StartTests
     Private Const Company2 As String = "ventaruta_test_e2"
 

@@ -1,4 +1,4 @@
-''' <summary>Issue: Vendedores, Usuarios and Menús.</summary>
+''' <summary>Vendedores, Usuarios and Menús.</summary>
 Public Class VendedoresTests
 
     Private Shared Sub Seller(ByVal code As String, Optional ByVal estatus As Integer = 1)
