@@ -212,7 +212,7 @@ Public Class Cortes
         If Tipo > 1 Then
             drCaja = db.ExecuteReader("SELECT NUM_CAJ FROM tblVentaEnEspera WHERE NUM_CAJ=" & Cajas.Codigo & ";", cn)
             If drCaja.HasRows Then
-                MessageBox.Show("No es posible hacer corte a la caja seleccionada" & Convert.ToChar(13) & Convert.ToChar(10) & "Tiene ventas en espera", "Cortes", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show("No es posible hacer corte a la caja seleccionada" & vbCrLf & "Tiene ventas en espera", "Cortes", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 drCaja.Close()
                 drCaja = Nothing
                 cn.Close()
@@ -236,7 +236,7 @@ Public Class Cortes
                 bNoImprimir = True
             End If
             ' For partial and final closings, USO_CAJ = -1 locks the register. It is set back to 0
-            ' at 651 or 671.
+            ' when there are no movements or after the closing message.
             If Tipo > 1 Then
                 If CBool(rowCaja("USO_CAJ")) Then
                     MessageBox.Show("La caja está en uso", Pacific.FunctionStatic.ReadIni("MENSAJE", "MSG07", Application.StartupPath), MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
@@ -278,7 +278,7 @@ Public Class Cortes
                 Else
                     On Error GoTo ErrorInsertar
                     bTerminado = True
-                    ' IMP_COR starts at 0 and is filled at 646 once the total is known.
+                    ' IMP_COR starts at 0 and is filled after the loop once the total is known.
                     cmd = db.ExecuteCommand("INSERT INTO tblCortes (COD_CAJ,HORA_COR,FECHA_COR,COD_USU,TIP_COR,IMP_COR,FOL_COR,TUR_COR,USU_AUT,COD_SUCU) VALUES (" & Cajas.Codigo & "," & objFormato.GenerarHora(CDate(DateTime.Now.ToLongTimeString), db.ProviderNumber) & "," & objFormato.GenerarFecha(Fecha.Value, db.ProviderNumber) & ",'" & CodUser & "'," & Tipo & ",0,'" & FolioCorte & "'," & iTurno & ",'" & sUsuReg & "','');")
                     On Error GoTo 0
                 End If
@@ -289,7 +289,7 @@ Public Class Cortes
             Sucursal = ""
             For Each rowMov In dsMovimientos.Tables(0).Rows
                 NumMov = CShort(rowMov("NUM_MOV"))
-                ' Only the last row's branch ends up written to the closing at 646.
+                ' Only the last row's branch ends up written to the closing after the loop.
                 Sucursal = CStr(rowMov("COD_SUCU"))
                 Select Case Tipo
                     Case 1

@@ -9,7 +9,7 @@ Public Class Entrada
             WriteIni("VTA EN RUTA", "PATHXML", Application.StartupPath & "\Temp\" & PathXML, Application.StartupPath)
         End If
 
-        Label8.Text = "VENTA EN RUTA Y LIQUIDACIONES v. " & System.Windows.Forms.Application.ProductVersion.ToString().Substring(0, 3)
+        Label8.Text = "VENTA EN RUTA Y LIQUIDACIONES v. " & System.Windows.Forms.Application.ProductVersion.Substring(0, 3)
 
         Dim ruEntrada As New RuleBusinessEntrada
 
@@ -51,7 +51,7 @@ Public Class Entrada
         If String.IsNullOrEmpty(MainVentaRuta.Company.ConnectionString) Then Return
 
         Dim dataReader As System.Data.Common.DbDataReader
-        Dim objConexc As PSRegistros.clsRegistros = New PSRegistros.clsRegistros
+        Dim cRegistros As PSRegistros.clsRegistros = New PSRegistros.clsRegistros
         Dim cnxBD As Pacific.DataBase
         Dim cmdConsulta, passText1 As String
 
@@ -83,7 +83,7 @@ Public Class Entrada
                 Return
             End If
             ' The stored password is decrypted and compared as plain text with what was typed.
-            passText1 = objConexc.Desencriptar(dataReader("PASS1_USU"))
+            passText1 = cRegistros.Desencriptar(dataReader("PASS1_USU"))
 
             If passText1 = Pass.Text Then
                 'las cuentas coinciden y se da acceso al usuario

@@ -8,10 +8,10 @@ Public Class MainMenu
     ''' </summary>
     Private Sub MainMenu_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         If MessageBox.Show("¿Deseas salir?", "Venta en Ruta", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-            Dim __base As New Pacific.DataBase(Application.StartupPath, Company.Id, Company.CompaniesDBConnection)
+            Dim db As New Pacific.DataBase(Application.StartupPath, Company.Id, Company.CompaniesDBConnection)
             ' Single quotes in the user code are doubled so the code stays inside the SQL string
             ' literal. ESTATUS=0 marks this user as logged out.
-            __base.ExecuteCommand("UPDATE tblUsuarios SET ESTATUS=0 WHERE COD_USU='" & Replace(CodUser, "'", "''") & "';")
+            db.ExecuteCommand("UPDATE tblUsuarios SET ESTATUS=0 WHERE COD_USU='" & Replace(CodUser, "'", "''") & "';")
             ' Stores the current company id in the VARIOS section of the ini file under the
             ' startup path, so the next start can reopen it.
             WriteIni("VARIOS", "EMPRESA", Company.Id, Application.StartupPath)
@@ -29,7 +29,7 @@ Public Class MainMenu
         End
     End Sub
     Private Sub MainMenu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Me.Text = "Venta en Ruta y Liquidaciones v. " & Application.ProductVersion.ToString.Substring(0, 3)
+        Me.Text = "Venta en Ruta y Liquidaciones v. " & Application.ProductVersion.Substring(0, 3)
         RecorrerControles(Me.MenuStrip1)
     End Sub
     Public Sub New()
@@ -49,7 +49,7 @@ Public Class MainMenu
     End Sub
 
     Private Sub mnuLiqCor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLiqCor.Click
-        Dim blnCash = False, blnDependence As Boolean = False
+        Dim blnDependence As Boolean = False
         Dim aAutorizaciones As PS_FormasVB.clsFormsAutorizaciones = New PS_FormasVB.clsFormsAutorizaciones
         Dim corte As Cortes
 
@@ -79,7 +79,7 @@ Public Class MainMenu
     End Sub
 
     Private Sub mnuAlmCam_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAlmCam.Click
-        Dim blnCash = False, blnDependence As Boolean = False
+        Dim blnDependence As Boolean = False
         Dim aAutorizaciones As PS_FormasVB.clsFormsAutorizaciones = New PS_FormasVB.clsFormsAutorizaciones
 
         If Company.ConexionDependencia.Length > 0 Then blnDependence = True
@@ -90,10 +90,10 @@ Public Class MainMenu
     End Sub
 
     Private Sub mnuLiqLiq_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLiqLiq.Click
-        Dim blnCash As Boolean = False : Dim aAutorizaciones As PS_FormasVB.clsFormsAutorizaciones = New PS_FormasVB.clsFormsAutorizaciones
-        If Company.ConexionDependencia.Length > 0 Then blnCash = True
+        Dim blnDependence As Boolean = False : Dim aAutorizaciones As PS_FormasVB.clsFormsAutorizaciones = New PS_FormasVB.clsFormsAutorizaciones
+        If Company.ConexionDependencia.Length > 0 Then blnDependence = True
 
-        aAutorizaciones.MostrarCajaPuntoDeVenta(Application.StartupPath, Company.ConnectionString, Company.ProviderDB, blnCash, Company.Id, PS_FormasVB.PSProyectos.Liquidaciones, PS_FormasVB.PSTiposDeCaja.LIQUIDACION_ENTREGA, "mnuLiqLiq")
+        aAutorizaciones.MostrarCajaPuntoDeVenta(Application.StartupPath, Company.ConnectionString, Company.ProviderDB, blnDependence, Company.Id, PS_FormasVB.PSProyectos.Liquidaciones, PS_FormasVB.PSTiposDeCaja.LIQUIDACION_ENTREGA, "mnuLiqLiq")
 
         ' Cashier and cash-box codes from the authorization are stored before LiquidarRuta opens.
         If (aAutorizaciones.AutorizacionExitosa = True) Then
@@ -165,18 +165,18 @@ Public Class MainMenu
         If ocultar = False Then
             ' Every top-level item is cast to ToolStripMenuItem. Adding a separator or another
             ' item type to MenuStrip1 would throw here.
-            For Each __menu As ToolStripMenuItem In Me.MenuStrip1.Items
-                If nameMenu = __menu.Name Then
+            For Each itemMenu As ToolStripMenuItem In Me.MenuStrip1.Items
+                If nameMenu = itemMenu.Name Then
                     Me.MenuStrip1.Items(nameMenu).Enabled = enabledMenu
                     Me.MenuStrip1.Items(nameMenu).Visible = True
                     Exit For
                 End If
-                If __menu.DropDownItems.Count > 0 Then
+                If itemMenu.DropDownItems.Count > 0 Then
                     Dim cont As Int16 = 0
-                    For cont = 0 To __menu.DropDownItems.Count - 1
-                        If __menu.DropDownItems(cont).Name = nameMenu Then
-                            __menu.DropDownItems(cont).Enabled = enabledMenu
-                            __menu.DropDownItems(cont).Visible = True
+                    For cont = 0 To itemMenu.DropDownItems.Count - 1
+                        If itemMenu.DropDownItems(cont).Name = nameMenu Then
+                            itemMenu.DropDownItems(cont).Enabled = enabledMenu
+                            itemMenu.DropDownItems(cont).Visible = True
                             ' Exit For leaves only the drop-down loop. The outer loop keeps
                             ' scanning the remaining top-level menus.
                             Exit For
@@ -186,18 +186,18 @@ Public Class MainMenu
             Next
         Else
             If userMenu = CodUser Then
-                For Each __menu As ToolStripMenuItem In Me.MenuStrip1.Items
-                    If nameMenu = __menu.Name Then
+                For Each itemMenu As ToolStripMenuItem In Me.MenuStrip1.Items
+                    If nameMenu = itemMenu.Name Then
                         Me.MenuStrip1.Items(nameMenu).Enabled = False
                         Me.MenuStrip1.Items(nameMenu).Visible = False
                         Exit For
                     End If
-                    If __menu.DropDownItems.Count > 0 Then
+                    If itemMenu.DropDownItems.Count > 0 Then
                         Dim cont As Int16 = 0
-                        For cont = 0 To __menu.DropDownItems.Count - 1
-                            If __menu.DropDownItems(cont).Name = nameMenu Then
-                                __menu.DropDownItems(cont).Enabled = False
-                                __menu.DropDownItems(cont).Visible = False
+                        For cont = 0 To itemMenu.DropDownItems.Count - 1
+                            If itemMenu.DropDownItems(cont).Name = nameMenu Then
+                                itemMenu.DropDownItems(cont).Enabled = False
+                                itemMenu.DropDownItems(cont).Visible = False
                                 Exit For
                             End If
                         Next
@@ -212,7 +212,7 @@ Public Class MainMenu
     ''' message.
     ''' </summary>
     Private Sub mnuLiqArq_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLiqArq.Click
-        Dim blnCash = False, blnDependence As Boolean = False
+        Dim blnDependence As Boolean = False
         Dim aAutorizaciones As PS_FormasVB.clsFormsAutorizaciones = New PS_FormasVB.clsFormsAutorizaciones
         Dim corte As Cortes
 

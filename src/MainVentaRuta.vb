@@ -107,7 +107,7 @@ Module MainVentaRuta
         Dim cnConexion, cnConexion2 As System.Data.Common.DbConnection
         Dim rstRegistros As System.Data.Common.DbDataReader
         ' Keeps the current company id so a failed connection can reload the previous company.
-        Dim i As Short = Company.Id
+        Dim previousEnterprise As Short = Company.Id
         Dim CompDBConnection As String
         Dim db As DataBase
         ' Set while the previous company is reloaded after a failed connection, so it is reloaded once.
@@ -143,7 +143,7 @@ Module MainVentaRuta
                 MessageBox.Show("Error de conexión")
                 If Not reloading Then
                     reloading = True
-                    RefreshActiveEnterprise(i)
+                    RefreshActiveEnterprise(previousEnterprise)
                     reloading = False
                 End If
             End Try
@@ -160,7 +160,7 @@ Module MainVentaRuta
         Dim i, ncntErrores As Integer
         Dim cCajaT As System.Windows.Forms.TextBox
         Dim frm As Form
-        ncntErrores = 0
+        ncntErrores = ErrorCaracter.NoHayError
         frm = Formulario
         ' Only direct child controls are scanned, so text boxes inside panels or group boxes are
         ' not checked.
@@ -173,9 +173,9 @@ Module MainVentaRuta
                     ' InStr is 1-based, so for "ab'c" it returns 3 and the selection starts at 2.
                     cCajaT.SelectionStart = InStr(cCajaT.Text, Chr(39)) - 1
                     cCajaT.SelectionLength = 1
-                    ' The result is 1 no matter how many boxes fail, and the last failing box
+                    ' The result is EXISTEERROR no matter how many boxes fail, and the last failing box
                     ' keeps the focus.
-                    ncntErrores = 1
+                    ncntErrores = ErrorCaracter.EXISTEERROR
                 End If
             End If
         Next

@@ -246,8 +246,8 @@ Public Class RegistraMovimientos
                 Me.Grabar.MovementsCount = Convert.ToInt16(rowVisit("MovementNumber")) + 1
                 Me.Grabar.Report = rowVisit("Report")
                 Me.Grabar.Note = rowVisit("Note")
-                Dim rowNumber As Object = Me.Grabar.GetNumberRowVisit(Me.FolioLiquidaciones.Text & entVenta.CodigoCliente)
-                Me.Grabar.UpdateVisit(CInt(rowNumber))
+                Dim numberRowVisit As Object = Me.Grabar.GetNumberRowVisit(Me.FolioLiquidaciones.Text & entVenta.CodigoCliente)
+                Me.Grabar.UpdateVisit(CInt(numberRowVisit))
             End If
 
             Me.Grabar.MovementType = MovementsType.Sale
@@ -268,8 +268,8 @@ Public Class RegistraMovimientos
             ' above 0 are recorded.
             For i = 0 To Me.DataGrid.Rows.Count - 1
                 If Convert.ToDecimal(Me.DataGrid.Item(Me.Abono.Name, i).Value) > 0 Then
-                    Dim detallePagoF As Object = New DetallePago(Me.DataGrid.Item(Me.Abono.Name, i).Value.ToString, Me.DataGrid.Item(Me.FolioDocumento.Name, i).Value.ToString)
-                    entPago += CType(detallePagoF, DetallePago)
+                    Dim detallePagoF As New DetallePago(Me.DataGrid.Item(Me.Abono.Name, i).Value.ToString, Me.DataGrid.Item(Me.FolioDocumento.Name, i).Value.ToString)
+                    entPago += detallePagoF
 
                     ' DataRowCollection.Add fills columns in order. The document folio therefore
                     ' lands in CodArt, the amount in Desc, and Cant stays empty.
@@ -309,8 +309,8 @@ Public Class RegistraMovimientos
                 Me.Grabar.MovementsCount = Convert.ToInt16(rowVisit("MovementNumber")) + 1
                 Me.Grabar.Report = rowVisit("Report")
                 Me.Grabar.Note = rowVisit("Note")
-                Dim rowNumber As Object = Me.Grabar.GetNumberRowVisit(Me.FolioLiquidaciones.Text & entPago.CodigoCliente)
-                Me.Grabar.UpdateVisit(CInt(rowNumber))
+                Dim numberRowVisit As Object = Me.Grabar.GetNumberRowVisit(Me.FolioLiquidaciones.Text & entPago.CodigoCliente)
+                Me.Grabar.UpdateVisit(CInt(numberRowVisit))
             End If
             Me.Grabar.MovementType = MovementsType.Payment
             Me.Grabar.SaleAmount = entPago.Total
@@ -365,8 +365,8 @@ Public Class RegistraMovimientos
                 Me.Grabar.MovementsCount = Convert.ToInt16(rowVisit("MovementNumber")) + 1
                 Me.Grabar.Report = rowVisit("Report")
                 Me.Grabar.Note = rowVisit("Note")
-                Dim rowNumber As Object = Me.Grabar.GetNumberRowVisit(Me.FolioLiquidaciones.Text & entPedido.CodigoCliente)
-                Me.Grabar.UpdateVisit(CInt(rowNumber))
+                Dim numberRowVisit As Object = Me.Grabar.GetNumberRowVisit(Me.FolioLiquidaciones.Text & entPedido.CodigoCliente)
+                Me.Grabar.UpdateVisit(CInt(numberRowVisit))
             End If
             Me.Grabar.MovementType = MovementsType.Order
             Me.Grabar.SaleAmount = entPedido.Total
@@ -418,8 +418,8 @@ Public Class RegistraMovimientos
                 Me.Grabar.MovementsCount = Convert.ToInt16(rowVisit("MovementNumber")) + 1
                 Me.Grabar.Report = rowVisit("Report")
                 Me.Grabar.Note = rowVisit("Note")
-                Dim rowNumber As Object = Me.Grabar.GetNumberRowVisit(Me.FolioLiquidaciones.Text & entDevolucion.CodigoCliente)
-                Me.Grabar.UpdateVisit(CInt(rowNumber))
+                Dim numberRowVisit As Object = Me.Grabar.GetNumberRowVisit(Me.FolioLiquidaciones.Text & entDevolucion.CodigoCliente)
+                Me.Grabar.UpdateVisit(CInt(numberRowVisit))
             End If
             Me.Grabar.MovementType = MovementsType.ArticleReturn
             Me.Grabar.AddNewMovement()
@@ -477,8 +477,8 @@ Public Class RegistraMovimientos
                 Me.Grabar.MovementsCount = Convert.ToInt16(rowVisit("MovementNumber")) + 1
                 Me.Grabar.Report = rowVisit("Report")
                 Me.Grabar.Note = rowVisit("Note")
-                Dim rowNumber As Object = Me.Grabar.GetNumberRowVisit(Me.FolioLiquidaciones.Text & entIntercambio.CodigoCliente)
-                Me.Grabar.UpdateVisit(CInt(rowNumber))
+                Dim numberRowVisit As Object = Me.Grabar.GetNumberRowVisit(Me.FolioLiquidaciones.Text & entIntercambio.CodigoCliente)
+                Me.Grabar.UpdateVisit(CInt(numberRowVisit))
             End If
             Me.Grabar.MovementType = MovementsType.ArticleChange
             Me.Grabar.AddNewMovement()
@@ -543,12 +543,10 @@ Public Class RegistraMovimientos
         Dim mgArticulos As New ManagerProducts(Application.StartupPath, MainVentaRuta.Company.Id, MainVentaRuta.Company.CompaniesDBConnection)
         ' The user may type any code the product manager recognizes. It is normalized to the
         ' principal code before the price and catalog lookups.
-        Dim codigoPrincipal As String = mgArticulos.CodigoPrincipalDeArticulo(codigo1)
-        codigo1 = codigoPrincipal
+        codigo1 = mgArticulos.CodigoPrincipalDeArticulo(codigo1)
 
         If Me.tipoCodigoArticulo <> "1" Then
-            Dim codigoAlterno As String = mgArticulos.CodigoAlternoDeArticulo(codigo1, CInt(tipoCodigoArticulo))
-            codigo2 = codigoAlterno
+            codigo2 = mgArticulos.CodigoAlternoDeArticulo(codigo1, CInt(tipoCodigoArticulo))
         End If
 
         Dim mdb As New DataBase(Application.StartupPath, MainVentaRuta.Company.Id, MainVentaRuta.Company.CompaniesDBConnection)
@@ -575,7 +573,7 @@ Public Class RegistraMovimientos
 
         ' codigoUnidad is always "" here, so DevuelvePrecio chooses the unit itself.
         ' ModificarPartida passes the unit the user picked instead.
-        Dim devuelvePrecio As New DevuelvePrecio(codigoCliente, cantidad, codigo1, codigoUnidad, CType(ArrTmp, System.Array), mdb.ConnectionString, Application.StartupPath, MainVentaRuta.Company.Id)
+        Dim devuelvePrecio As New DevuelvePrecio(codigoCliente, cantidad, codigo1, codigoUnidad, ArrTmp, mdb.ConnectionString, Application.StartupPath, MainVentaRuta.Company.Id)
 
         If devuelvePrecio.Error = False Then
             ' A fractional quantity is checked against the unit. For example, 2.5 rounds to 2 and
@@ -665,14 +663,12 @@ Public Class RegistraMovimientos
         End If
 
         Dim mgArticulos As New ManagerProducts(Application.StartupPath, MainVentaRuta.Company.Id, MainVentaRuta.Company.CompaniesDBConnection)
-        Dim codigoPrincipal As String = mgArticulos.CodigoPrincipalDeArticulo(codigo1)
         codigo2 = ""
 
-        codigo1 = codigoPrincipal
+        codigo1 = mgArticulos.CodigoPrincipalDeArticulo(codigo1)
 
         If Me.tipoCodigoArticulo <> "1" Then
-            Dim codigoAlterno As String = mgArticulos.CodigoAlternoDeArticulo(codigo1, CInt(tipoCodigoArticulo))
-            codigo2 = codigoAlterno
+            codigo2 = mgArticulos.CodigoAlternoDeArticulo(codigo1, CInt(tipoCodigoArticulo))
         End If
 
         Dim mdb As New DataBase(Application.StartupPath, MainVentaRuta.Company.Id, MainVentaRuta.Company.CompaniesDBConnection)
@@ -693,7 +689,7 @@ Public Class RegistraMovimientos
             ArrTmp.SetValue(Me.DataGrid.Item(Me.Unidad.Name, cont).Value.ToString, 4, cont)
         Next
 
-        Dim devuelvePrecio As New DevuelvePrecio(codigoCliente, cantidad, codigo1, codigoUnidad, CType(ArrTmp, System.Array), mdb.ConnectionString, Application.StartupPath, MainVentaRuta.Company.Id)
+        Dim devuelvePrecio As New DevuelvePrecio(codigoCliente, cantidad, codigo1, codigoUnidad, ArrTmp, mdb.ConnectionString, Application.StartupPath, MainVentaRuta.Company.Id)
 
         If devuelvePrecio.Error = False Then
             If Math.Round(cantidad) <> cantidad Then
@@ -944,8 +940,8 @@ Public Class RegistraMovimientos
          AddRow()
          Me.DataGrid.Item(Me.Cantidad.Name, Me.DataGrid.Rows.Count - 1).Value = Venta.Detalles.Item(i).Cantidad
          Me.DataGrid.Item(Me.Articulo.Name, Me.DataGrid.Rows.Count - 1).Value = Venta.Detalles.Item(i).CodigoArticulo
-         Dim dg As ArrayList = GetUnidadesArticulo(Venta.Detalles.Item(i).CodigoArticulo)
-         Me.DataGrid.Item(Me.Unidad.Name, Me.DataGrid.Rows.Count - 1) = FillUnidadesArticulo(dg)
+         Dim arrunidades As ArrayList = GetUnidadesArticulo(Venta.Detalles.Item(i).CodigoArticulo)
+         Me.DataGrid.Item(Me.Unidad.Name, Me.DataGrid.Rows.Count - 1) = FillUnidadesArticulo(arrunidades)
          Me.DataGrid.Item(Me.Unidad.Name, Me.DataGrid.Rows.Count - 1).Value = Venta.Detalles.Item(i).CodigoUnidad
          Me.DataGrid.Item(Me.Precio.Name, Me.DataGrid.Rows.Count - 1).Value = Venta.Detalles.Item(i).Precio
          If Venta.Detalles.Item(i).Descripcion1Articulo = String.Empty Then
@@ -1018,8 +1014,8 @@ Public Class RegistraMovimientos
          AddRow()
          Me.DataGrid.Item(Me.Cantidad.Name, Me.DataGrid.Rows.Count - 1).Value = Pedido.Detalles.Item(i).Cantidad
          Me.DataGrid.Item(Me.Articulo.Name, Me.DataGrid.Rows.Count - 1).Value = Pedido.Detalles.Item(i).CodigoArticulo
-         Dim dg As ArrayList = GetUnidadesArticulo(Pedido.Detalles.Item(i).CodigoArticulo)
-         Me.DataGrid.Item(Me.Unidad.Name, Me.DataGrid.Rows.Count - 1) = FillUnidadesArticulo(dg)
+         Dim arrunidades As ArrayList = GetUnidadesArticulo(Pedido.Detalles.Item(i).CodigoArticulo)
+         Me.DataGrid.Item(Me.Unidad.Name, Me.DataGrid.Rows.Count - 1) = FillUnidadesArticulo(arrunidades)
          Me.DataGrid.Item(Me.Unidad.Name, Me.DataGrid.Rows.Count - 1).Value = Pedido.Detalles.Item(i).CodigoUnidad
          Me.DataGrid.Item(Me.Precio.Name, Me.DataGrid.Rows.Count - 1).Value = Pedido.Detalles.Item(i).Precio
          If Pedido.Detalles.Item(i).Descripcion1Articulo = String.Empty Then
@@ -1065,8 +1061,8 @@ Public Class RegistraMovimientos
          AddRow()
          Me.DataGrid.Item(Me.Cantidad.Name, Me.DataGrid.Rows.Count - 1).Value = Devolucion.Detalles.Item(i).Cantidad
          Me.DataGrid.Item(Me.Articulo.Name, Me.DataGrid.Rows.Count - 1).Value = Devolucion.Detalles.Item(i).CodigoArticulo
-         Dim dg As ArrayList = GetUnidadesArticulo(Devolucion.Detalles.Item(i).CodigoArticulo)
-         Me.DataGrid.Item(Me.Unidad.Name, Me.DataGrid.Rows.Count - 1) = FillUnidadesArticulo(dg)
+         Dim arrunidades As ArrayList = GetUnidadesArticulo(Devolucion.Detalles.Item(i).CodigoArticulo)
+         Me.DataGrid.Item(Me.Unidad.Name, Me.DataGrid.Rows.Count - 1) = FillUnidadesArticulo(arrunidades)
          Me.DataGrid.Item(Me.Unidad.Name, Me.DataGrid.Rows.Count - 1).Value = Devolucion.Detalles.Item(i).CodigoUnidad
          Me.DataGrid.Item(Me.Precio.Name, Me.DataGrid.Rows.Count - 1).Value = Devolucion.Detalles.Item(i).Precio
          If Devolucion.Detalles.Item(i).Descripcion1Articulo = String.Empty Then
@@ -1112,8 +1108,8 @@ Public Class RegistraMovimientos
          AddRow()
          Me.DataGrid.Item(Me.Cantidad.Name, Me.DataGrid.Rows.Count - 1).Value = Intercambio.Detalles.Item(i).Cantidad
          Me.DataGrid.Item(Me.Articulo.Name, Me.DataGrid.Rows.Count - 1).Value = Intercambio.Detalles.Item(i).CodigoArticulo
-         Dim dg As ArrayList = GetUnidadesArticulo(Intercambio.Detalles.Item(i).CodigoArticulo)
-         Me.DataGrid.Item(Me.Unidad.Name, Me.DataGrid.Rows.Count - 1) = FillUnidadesArticulo(dg)
+         Dim arrunidades As ArrayList = GetUnidadesArticulo(Intercambio.Detalles.Item(i).CodigoArticulo)
+         Me.DataGrid.Item(Me.Unidad.Name, Me.DataGrid.Rows.Count - 1) = FillUnidadesArticulo(arrunidades)
          Me.DataGrid.Item(Me.Unidad.Name, Me.DataGrid.Rows.Count - 1).Value = Intercambio.Detalles.Item(i).CodigoUnidad
          Me.DataGrid.Item(Me.Precio.Name, Me.DataGrid.Rows.Count - 1).Value = Intercambio.Detalles.Item(i).Precio
          If Intercambio.Detalles.Item(i).Descripcion1Articulo = String.Empty Then
@@ -1223,10 +1219,10 @@ Public Class RegistraMovimientos
       Dim selectedItem As Object
       Dim rowIndex As Integer
       For Each selectedItem In Me.DataGrid.SelectedCells
-         Dim oDataGrid As DataGridViewCell = CType(selectedItem, DataGridViewCell)
-         If oDataGrid.RowIndex >= 0 And oDataGrid.RowIndex <> Me.DataGrid.RowCount - 1 And Not oDataGrid.IsInEditMode Then
+         Dim oCell As DataGridViewCell = CType(selectedItem, DataGridViewCell)
+         If oCell.RowIndex >= 0 And oCell.RowIndex <> Me.DataGrid.RowCount - 1 And Not oCell.IsInEditMode Then
             Try
-               rowIndex = oDataGrid.RowIndex
+               rowIndex = oCell.RowIndex
                Me.DataGrid.Rows.RemoveAt(rowIndex)
                Me.ArrayDescripcionArticulos.RemoveAt(rowIndex)
                Me.DescripcionArticulo.Text = ""
@@ -1252,14 +1248,14 @@ Public Class RegistraMovimientos
    Private Sub Registro_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Registro.SelectedIndexChanged
       FillControls()
       AgregarControls()
-      Me.FunctionsBar.Items(2).Enabled = True
+      Me.FunctionSearchArticulos.Enabled = True
       Select Case Registro.SelectedIndex
          Case 0
             Label4.Text = Registro.TabPages(0).Text
             FillListView(TypeMovement.Venta)
          Case 1
             Label4.Text = Registro.TabPages(1).Text
-            Me.FunctionsBar.Items(2).Enabled = False
+            Me.FunctionSearchArticulos.Enabled = False
             FillListView(TypeMovement.Pago)
          Case 2
             Label4.Text = Registro.TabPages(2).Text
@@ -1416,9 +1412,9 @@ Public Class RegistraMovimientos
          Me.Grabar.UpdateLiquidationFolio()
 
          ' If no file exists at this path, XmlDocument.Load throws.
-         Dim rewdXML As New Xml.XmlDocument()
-         rewdXML.Load(pathXMl + "\" + Me.FolioLiquidaciones.Text + ".Xml")
-         Dim rxmlVta As New ReadXmlVentaRuta(rewdXML, Application.StartupPath, MainVentaRuta.Company.Id, MainVentaRuta.Company.CompaniesDBConnection)
+         Dim readXML As New Xml.XmlDocument()
+         readXML.Load(pathXMl + "\" + Me.FolioLiquidaciones.Text + ".Xml")
+         Dim rxmlVta As New ReadXmlVentaRuta(readXML, Application.StartupPath, MainVentaRuta.Company.Id, MainVentaRuta.Company.CompaniesDBConnection)
 
          Dim listV = rxmlVta.GetVentas
          If listV.Count > 0 Then
@@ -1622,7 +1618,7 @@ Public Class RegistraMovimientos
          Case Keys.F6
             Me.FunctionsBar_ItemClicked(Me.FunctionsBar, toolSearchClient)
          Case Keys.F7
-            If Me.FunctionsBar.Items(2).Enabled = True Then
+            If Me.FunctionSearchArticulos.Enabled = True Then
                Me.FunctionsBar_ItemClicked(Me.FunctionsBar, toolSearchArticulo)
             End If
          Case Keys.F10

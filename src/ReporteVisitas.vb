@@ -48,7 +48,7 @@ Public Class ReporteVisitas
         Process.Start(AyudaArc)
     End Sub
     Private Sub ReporteVisitas_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        Dim NextEvent As New System.Windows.Forms.ToolStripItemClickedEventArgs(FunctionHelp)
+        Dim HelpEvent As New System.Windows.Forms.ToolStripItemClickedEventArgs(FunctionHelp)
         Dim NewEvent As New System.Windows.Forms.ToolStripItemClickedEventArgs(FunctionNew)
         Dim DeleteEvent As New System.Windows.Forms.ToolStripItemClickedEventArgs(FunctionDelete)
         Dim SearchEvent As New System.Windows.Forms.ToolStripItemClickedEventArgs(FunctionSearch)
@@ -67,7 +67,7 @@ Public Class ReporteVisitas
                 FunctionsBar_ItemClicked(FunctionsBar, UpdateEvent)
                 FunctionsBar_ItemClicked(FunctionsBar, NewEvent)
             Case Keys.F1
-                FunctionsBar_ItemClicked(FunctionsBar, NextEvent)
+                FunctionsBar_ItemClicked(FunctionsBar, HelpEvent)
             Case Keys.Escape
                 FunctionsBar_ItemClicked(FunctionsBar, EscapeEvent)
         End Select
@@ -108,7 +108,7 @@ Public Class ReporteVisitas
     End Sub
     Private Sub Code_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Code.KeyPress
         Select Case Asc(e.KeyChar)
-            Case 13
+            Case Keys.Enter
                 VerDatos(Code.Text)
         End Select
     End Sub

@@ -127,7 +127,7 @@ Public Class Rutas
         If e.KeyChar = Chr(39) Then
             Beep()
             e.Handled = True
-        ElseIf e.KeyChar = Convert.ToChar(13) Then
+        ElseIf e.KeyChar = Convert.ToChar(Keys.Enter) Then
             SendKeys.Send("{Tab}")
             e.Handled = True
         End If
@@ -141,7 +141,7 @@ Public Class Rutas
     Private Sub VerDatos(ByVal Codigo As String)
 
         Dim oDBEditor As DataBase
-        Dim dbCmd As DbDataReader
+        Dim dbReader As DbDataReader
         Dim cnn As DbConnection
 
         oDBEditor = New DataBase(Application.StartupPath, _
@@ -151,31 +151,31 @@ Public Class Rutas
         cnn = oDBEditor.CreateDBConnection
         cnn.Open()
 
-        dbCmd = oDBEditor.ExecuteReader("SELECT COD_RUTA, DES_RUTA, POR_CAR, " & _
+        dbReader = oDBEditor.ExecuteReader("SELECT COD_RUTA, DES_RUTA, POR_CAR, " & _
                     "PREFIJO, FOL_VTA, FOL_PED, FOL_PAG, FOL_DEV, FOL_CAM FROM tblRutas " & _
                     "WHERE COD_RUTA='" & SqlTexto(Codigo) & "';", cnn)
 
         ' With no matching row every field keeps its current value, so typing an unknown code
         ' keeps the data already shown.
-        If dbCmd.HasRows Then
+        If dbReader.HasRows Then
 
-            dbCmd.Read()
-            Me.Code.Text = dbCmd.Item("COD_RUTA")
-            Me.Description.Text = dbCmd.Item("DES_RUTA")
-            Me.PorCar.CtlText = dbCmd.Item("POR_CAR")
-            Me.Prefijo.Text = "" & dbCmd.Item("PREFIJO")
+            dbReader.Read()
+            Me.Code.Text = dbReader.Item("COD_RUTA")
+            Me.Description.Text = dbReader.Item("DES_RUTA")
+            Me.PorCar.CtlText = dbReader.Item("POR_CAR")
+            Me.Prefijo.Text = "" & dbReader.Item("PREFIJO")
             ' Each folio column holds a type digit, the two-letter prefix and the seven-digit
             ' number, so Substring(3) keeps only the number; "1AB0000001" loads as "0000001". An
             ' empty column leaves the text box as it was.
-            If dbCmd.Item("FOL_VTA").ToString.Length > 0 Then Me.Ventas.Text = "" & dbCmd.Item("FOL_VTA").ToString.Substring(3)
-            If dbCmd.Item("FOL_PED").ToString.Length > 0 Then Me.Pedidos.Text = "" & dbCmd.Item("FOL_PED").ToString.Substring(3)
-            If dbCmd.Item("FOL_PAG").ToString.Length > 0 Then Me.Pagos.Text = "" & dbCmd.Item("FOL_PAG").ToString.Substring(3)
-            If dbCmd.Item("FOL_DEV").ToString.Length > 0 Then Me.Devoluciones.Text = "" & dbCmd.Item("FOL_DEV").ToString.Substring(3)
-            If dbCmd.Item("FOL_CAM").ToString.Length > 0 Then Me.Intercambios.Text = "" & dbCmd.Item("FOL_CAM").ToString.Substring(3)
+            If dbReader.Item("FOL_VTA").ToString.Length > 0 Then Me.Ventas.Text = "" & dbReader.Item("FOL_VTA").ToString.Substring(3)
+            If dbReader.Item("FOL_PED").ToString.Length > 0 Then Me.Pedidos.Text = "" & dbReader.Item("FOL_PED").ToString.Substring(3)
+            If dbReader.Item("FOL_PAG").ToString.Length > 0 Then Me.Pagos.Text = "" & dbReader.Item("FOL_PAG").ToString.Substring(3)
+            If dbReader.Item("FOL_DEV").ToString.Length > 0 Then Me.Devoluciones.Text = "" & dbReader.Item("FOL_DEV").ToString.Substring(3)
+            If dbReader.Item("FOL_CAM").ToString.Length > 0 Then Me.Intercambios.Text = "" & dbReader.Item("FOL_CAM").ToString.Substring(3)
 
         End If
 
-        dbCmd.Close()
+        dbReader.Close()
         cnn.Close()
 
     End Sub
@@ -185,7 +185,7 @@ Public Class Rutas
         Dim TeclaPresionada As Integer
         TeclaPresionada = Asc(e.KeyChar)
         ' Enter loads the route at once. Leaving the box loads it again through Code_Leave.
-        If TeclaPresionada = 13 Then VerDatos(Me.Code.Text)
+        If TeclaPresionada = Keys.Enter Then VerDatos(Me.Code.Text)
 
     End Sub
 
@@ -203,7 +203,7 @@ Public Class Rutas
         End If
 
         Dim oDBEditor As DataBase
-        Dim dbCmd As DbDataReader
+        Dim dbReader As DbDataReader
         Dim Cnn As DbConnection
 
         oDBEditor = New DataBase(Application.StartupPath, _
@@ -214,12 +214,12 @@ Public Class Rutas
         Cnn = oDBEditor.CreateDBConnection
         Cnn.Open()
 
-        dbCmd = oDBEditor.ExecuteReader("SELECT COD_RUTA FROM tblRutas " & _
+        dbReader = oDBEditor.ExecuteReader("SELECT COD_RUTA FROM tblRutas " & _
                         "WHERE COD_RUTA='" & SqlTexto(Me.Code.Text) & "';", Cnn)
 
-        If dbCmd.HasRows Then
+        If dbReader.HasRows Then
 
-            dbCmd.Read()
+            dbReader.Read()
 
             ' An existing code is overwritten only after the user confirms. Declining still clears
             ' the form below.
@@ -227,7 +227,7 @@ Public Class Rutas
                     MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.Dialogresult.Yes Then
 
                 ' The reader is closed before the command runs on the same DataBase object.
-                dbCmd.Close()
+                dbReader.Close()
 
                 ' The folio is rebuilt as type digit, prefix, then number: 1 sales, 2 orders, 3
                 ' payments, 4 returns, 5 exchanges. With prefix "AB" and Ventas "0000001" this
@@ -242,7 +242,7 @@ Public Class Rutas
 
         Else
 
-            dbCmd.Close()
+            dbReader.Close()
             ' A new code is inserted without confirmation, with the same folio layout as the
             ' update.
             oDBEditor.ExecuteCommand("INSERT INTO tblRutas (COD_RUTA,DES_RUTA,POR_CAR, FOL_PED, FOL_VTA, FOL_DEV, FOL_CAM, FOL_PAG, PREFIJO) " & _
@@ -250,7 +250,7 @@ Public Class Rutas
             "'4" & SqlTexto(Prefijo.Text) & SqlTexto(Devoluciones.Text) & "', '5" & SqlTexto(Prefijo.Text) & SqlTexto(Intercambios.Text) & "', '3" & SqlTexto(Prefijo.Text) & SqlTexto(Pagos.Text) & "','" & SqlTexto(Prefijo.Text) & "');")
 
         End If
-        dbCmd.Close()
+        dbReader.Close()
         Cnn.Close()
         ' Runs whether the route was inserted, updated or left unchanged.
         Iniciar()
@@ -260,7 +260,7 @@ Public Class Rutas
     Private Sub Delete()
 
         Dim oDBEditor As DataBase
-        Dim dbCmd As DbDataReader
+        Dim dbReader As DbDataReader
         Dim Cnn As DbConnection
 
         oDBEditor = New DataBase(Application.StartupPath, _
@@ -270,28 +270,28 @@ Public Class Rutas
         Cnn = oDBEditor.CreateDBConnection
         Cnn.Open()
 
-        dbCmd = oDBEditor.ExecuteReader("SELECT COD_RUTA FROM tblRutas " & _
+        dbReader = oDBEditor.ExecuteReader("SELECT COD_RUTA FROM tblRutas " & _
                       "WHERE COD_RUTA='" & SqlTexto(Me.Code.Text) & "';", Cnn)
 
-        If dbCmd.HasRows Then
+        If dbReader.HasRows Then
 
-            dbCmd.Read()
+            dbReader.Read()
 
             If MessageBox.Show(FunctionStatic.ReadIni("MENSAJE", "MSG02", Application.StartupPath), FunctionStatic.ReadIni("MENSAJE", "MSG07", Application.StartupPath), _
                                 MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.Dialogresult.Yes Then
 
-                dbCmd.Close()
+                dbReader.Close()
                 oDBEditor.ExecuteCommand("DELETE FROM tblRutas WHERE COD_RUTA='" & SqlTexto(Me.Code.Text) & "';")
 
             End If
 
         Else
 
-            dbCmd.Close()
+            dbReader.Close()
             Cnn.Close()
 
         End If
-        dbCmd.Close()
+        dbReader.Close()
         Cnn.Close()
 
         ' Runs after a delete, a declined confirmation or a code that does not exist.
@@ -306,7 +306,7 @@ Public Class Rutas
     Private Function ValidaFolios() As String
 
         Dim oDBEditor As DataBase
-        Dim dbCmd As DbDataReader
+        Dim dbReader As DbDataReader
         Dim Cnn As DbConnection
         Dim msg As String = ""
         oDBEditor = New DataBase(Application.StartupPath, _
@@ -329,11 +329,11 @@ Public Class Rutas
 
             ' The current code is left out so a route can be saved again with its own prefix. Only
             ' the first clashing route is named in the message.
-            dbCmd = oDBEditor.ExecuteReader("SELECT DES_RUTA FROM tblRutas " & _
+            dbReader = oDBEditor.ExecuteReader("SELECT DES_RUTA FROM tblRutas " & _
                                             "WHERE COD_RUTA<>'" & SqlTexto(Me.Code.Text) & "' AND PREFIJO='" & SqlTexto(Me.Prefijo.Text) & "';", Cnn)
-            If dbCmd.HasRows Then
-                dbCmd.Read()
-                msg = dbCmd.GetString(0) & " ya tiene asignado el prefijo " & Me.Prefijo.Text
+            If dbReader.HasRows Then
+                dbReader.Read()
+                msg = dbReader.GetString(0) & " ya tiene asignado el prefijo " & Me.Prefijo.Text
             End If
         End If
 

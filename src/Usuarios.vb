@@ -223,7 +223,7 @@ Public Class Usuarios
     Private Sub Comision_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Comision.KeyPress
 
         If e.KeyChar <> Convert.ToChar(Keys.Back) Then
-            If Not IsNumeric(Comision.Text & Convert.ToChar(e.KeyChar)) Then
+            If Not IsNumeric(Comision.Text & e.KeyChar) Then
                 Beep()
                 e.Handled = True
             End If
@@ -240,7 +240,7 @@ Public Class Usuarios
     Private Sub Descuento_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Descuento.KeyPress
 
         If e.KeyChar <> Convert.ToChar(Keys.Back) Then
-            If Not IsNumeric(Descuento.Text & Convert.ToChar(e.KeyChar)) Then
+            If Not IsNumeric(Descuento.Text & e.KeyChar) Then
                 Beep()
                 e.Handled = True
             End If

@@ -52,7 +52,7 @@ Public Class Vehiculos
         If e.KeyChar = Convert.ToChar(39) Then
             Beep()
             e.Handled = True
-        ElseIf e.KeyChar = Convert.ToChar(13) Then
+        ElseIf e.KeyChar = Convert.ToChar(Keys.Enter) Then
             SendKeys.Send("{Tab}")
             e.Handled = True
         End If
@@ -188,14 +188,14 @@ Public Class Vehiculos
         Code.Focus()
     End Sub
 
-    Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Code.KeyPress
+    Private Sub Code_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Code.KeyPress
         Dim KeyAscii As Integer = Asc(e.KeyChar)
-        If KeyAscii = 13 Then
+        If KeyAscii = Keys.Enter Then
             VerDatos(Code.Text)
         End If
     End Sub
 
-    Private Sub TextBox1_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Code.Leave
+    Private Sub Code_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Code.Leave
         ' Leaving Code loads the matching truck; an empty code skips the lookup.
         If Code.Text.Length > 0 Then VerDatos(Code.Text)
     End Sub

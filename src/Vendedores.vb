@@ -472,8 +472,8 @@ Public Class Vendedores
     End Sub
 
     Private Sub Comision_KeyPressEvent(ByVal sender As Object, ByVal e As Axdlf_Controles.__Texto_KeyPressEvent) Handles Comision.KeyPressEvent
-        ' 13 is Enter. Setting keyAscii to 0 discards the key and focus returns to Code.
-        If e.keyAscii = 13 Then
+        ' Setting keyAscii to 0 discards the Enter key and focus returns to Code.
+        If e.keyAscii = Keys.Enter Then
             Me.Code.Focus()
             e.keyAscii = 0
         End If
