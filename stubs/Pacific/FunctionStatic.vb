@@ -54,12 +54,12 @@ Namespace Pacific
 
     ''' <summary>True for a digit or Backspace.</summary>
     Public Function NumericInt(ByVal c As Char) As Boolean
-        Return Char.IsDigit(c) OrElse c = ChrW(8)
+        Return Char.IsDigit(c) OrElse c = vbBack
     End Function
 
     ''' <summary>True for a letter or Backspace.</summary>
     Public Function OnlyText(ByVal c As Char) As Boolean
-        Return Char.IsLetter(c) OrElse c = ChrW(8)
+        Return Char.IsLetter(c) OrElse c = vbBack
     End Function
 
     ''' <summary>

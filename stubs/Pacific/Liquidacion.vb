@@ -243,10 +243,10 @@ Namespace Pacific
 
         ''' <summary>The settlement's file PATHXML\[FOL_LIQ].Xml read back; Nothing when there is none.</summary>
         Protected Function Archivo(ByVal folioLiquidacion As Object) As ReadXmlVentaRuta
-            Dim ruta As String = IO.Path.Combine(FunctionStatic.ReadIni("VTA EN RUTA", "PATHXML", startupPath), folioLiquidacion & ".Xml")
-            If Not IO.File.Exists(ruta) Then Return Nothing
+            Dim nombreArchivo As String = IO.Path.Combine(FunctionStatic.ReadIni("VTA EN RUTA", "PATHXML", startupPath), folioLiquidacion & ".Xml")
+            If Not IO.File.Exists(nombreArchivo) Then Return Nothing
             Dim documento As New Xml.XmlDocument()
-            documento.Load(ruta)
+            documento.Load(nombreArchivo)
             Return New ReadXmlVentaRuta(documento, startupPath, companyId, companiesDB)
         End Function
 

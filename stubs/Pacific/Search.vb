@@ -40,17 +40,17 @@ Namespace Pacific
                                          _principal = Convert.ToString(grid.CurrentRow.Cells(0).Value)
                                          form.DialogResult = DialogResult.OK
                                      End Sub
-                Dim keys As KeyEventHandler = Sub(sender, e)
-                                                  If e.KeyCode = System.Windows.Forms.Keys.Enter Then
+                Dim onKey As KeyEventHandler = Sub(sender, e)
+                                                  If e.KeyCode = Keys.Enter Then
                                                       e.Handled = True
                                                       pick()
-                                                  ElseIf e.KeyCode = System.Windows.Forms.Keys.Escape Then
+                                                  ElseIf e.KeyCode = Keys.Escape Then
                                                       form.DialogResult = DialogResult.Cancel
                                                   End If
                                               End Sub
                 AddHandler filtro.TextChanged, Sub() table.DefaultView.RowFilter = RowFilter(table, filtro.Text)
-                AddHandler filtro.KeyDown, keys
-                AddHandler grid.KeyDown, keys
+                AddHandler filtro.KeyDown, onKey
+                AddHandler grid.KeyDown, onKey
                 AddHandler grid.DoubleClick, Sub() pick()
                 filtro.Text = InitialFilter
                 form.ActiveControl = filtro

@@ -78,13 +78,6 @@ Public Class RecepcionTests
                 Function(c) If(TypeOf r.Cells(c).Value Is Decimal, CDec(r.Cells(c).Value).ToString("0.##"), CStr(r.Cells(c).Value))))).ToArray()
     End Function
 
-    Private Shared Function Search(ByVal folio As String) As Action(Of Form)
-        Return Sub(f)
-                   f.Controls.Find("Filtro", True)(0).Text = folio
-                   Key(f.Controls.Find("Grid", True)(0), Keys.Enter)
-               End Sub
-    End Function
-
     <Test>
     Public Sub F4LoadsTheRouteAndF10StoresWhatLiquidarRutaShows()
         WriteFile()
@@ -96,7 +89,7 @@ Public Class RecepcionTests
                 Key(f, Keys.F10)
                 Assert.AreEqual(0, f.ControlRecepcionCarga.Grid.Rows.Count)
                 Assert.AreEqual("", f.ControlRecepcionCarga.Folio.Text)
-            End Sub, Search(Folio))
+            End Sub, Pick(Folio))
         Assert.AreEqual(1, shown.Count, String.Join("|", shown))
         Assert.AreEqual("RA1 PZA 15.0000 150.00|RA2 CJA 5.0000 250.00|RA3 PZA 1.0000 7.00",
                         Sql("SELECT GROUP_CONCAT(CONCAT_WS(' ',COD1_ART,COD_UND,CANTIDAD,IMPORTE) ORDER BY REN_REC SEPARATOR '|') FROM tblRecepciones WHERE FOL_LIQ=@p0", Folio))
