@@ -48,13 +48,17 @@ Public Module Ui
     ''' <summary>Logs in on a new Entrada with company 1 picked; returns the main menu, new for each login.</summary>
     Public Function Login(Optional ByVal user As String = "SIST", Optional ByVal pass As String = "sist") As MainMenu
         VentaRuta.My.MyProject.Forms.MainMenu = Nothing
-        Dim entrada As Entrada = OpenEntrada()
+        SignIn(OpenEntrada(), user, pass)
+        Return VentaRuta.My.MyProject.Forms.MainMenu
+    End Function
+
+    ''' <summary>Picks company 1 on entrada, types user and pass and presses Enter.</summary>
+    Public Sub SignIn(ByVal entrada As Entrada, ByVal user As String, ByVal pass As String)
         entrada.Enterprises.SelectedIndex = 0
         entrada.User.Text = user
         entrada.Pass.Text = pass
         Key(entrada, Keys.Enter)
-        Return VentaRuta.My.MyProject.Forms.MainMenu
-    End Function
+    End Sub
 
     ''' <summary>Opens the screen of a main-menu item and runs body on it; the screen is then closed. The other answers go to the
     ''' dialogs the body opens, in order. Returns "caption: message" of those dialogs.</summary>
@@ -127,11 +131,7 @@ Public Module Ui
         Dim start As New Timer With {.Interval = 200}
         AddHandler start.Tick, Sub()
                                    start.Stop()
-                                   Dim entrada As Entrada = Application.OpenForms.OfType(Of Entrada)().Single()
-                                   entrada.Enterprises.SelectedIndex = 0
-                                   entrada.User.Text = user
-                                   entrada.Pass.Text = "sist"
-                                   Key(entrada, Keys.Enter)
+                                   SignIn(Application.OpenForms.OfType(Of Entrada)().Single(), user, "sist")
                                    Using New Dialogs(DialogResult.Yes)
                                        Click(VentaRuta.My.MyProject.Forms.MainMenu.mnuFileExi)
                                    End Using
